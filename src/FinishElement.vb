@@ -1,0 +1,19 @@
+Imports System
+Imports System.Drawing
+''' <summary>
+''' A finish marker drawn through the base Draw, ignoring bmp; it has no state or events of its own.
+''' </summary>
+Public Class FinishElement
+    Inherits MapElementZone
+
+
+    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+        Get
+            Return MyBase.GraphicsSize()
+        End Get
+    End Property
+
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        Me.Draw(gr)
+    End Sub
+End Class

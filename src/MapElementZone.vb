@@ -1,0 +1,15 @@
+Imports Microsoft.Drawing
+
+Public Class MapElementZone
+    Inherits ZoneGUI
+    Public Address As GeocodedAddress
+    Public Image As Microsoft.Drawing.IImage
+    Public Correction As Point
+Public Visible As Boolean
+    Protected Overridable Sub Draw(ByRef gr As Graphics)
+        If Not Visible Then Exit Sub
+        ' Draws the image with its top-left shifted back by Correction from the zone position,
+        ' e.g. zone at (100,50) and Correction (8,16) draws at (92,34).
+        gr.DrawImageAlphaChannel(Image, Zone.X - Correction.X, Zone.Y - Correction.Y)
+    End Sub
+End Class

@@ -1,0 +1,96 @@
+Public Class SplashZone
+	Inherits ZoneGUI
+	
+	Dim gTitle As New GraphicText(new Point(0,0),Color.Black,18,FontStyle.Bold)
+	Dim gVersion As New GraphicText(new Point(0,0),Color.Black,8,FontStyle.Regular)
+	''' <summary>
+	''' Public, unlike the other texts, so code outside this class can change the status text.
+	''' </summary>
+	Public gStatus As New GraphicText(new Point(0,0),Color.Black,8,FontStyle.Regular)
+	
+
+	Event SplashTimeout (sender As SplashZone)
+	
+	''' <summary>
+	''' Both logos are loaded from PNG files in New and released in Dispose by dropping the
+	''' references.
+	''' </summary>
+	Dim osmlogo As Microsoft.Drawing.IImage
+	Dim wmlogo As Microsoft.Drawing.IImage
+	
+	Private WithEvents cards As new CardsZone("cards")
+	''' <summary>
+	''' Stays empty until the cards zone raises CardSelected.
+	''' </summary>
+	Public card As String = ""
+	
+	Dim init As Boolean = True
+	
+	Public Sub New (n As String, version As String)
+		MyBase.New(n)
+		
+		gVersion.AddLine(version)
+		gTitle.AddLine("ZenvoRo")
+		
+		osmlogo = Helper.getPNGImage("osmlogo.png")
+		wmlogo = Helper.getPNGImage("wmlogo.png")
+	End Sub
+	
+	''' <summary>
+	''' The pointer handlers forward to the base and always report the event as handled.
+	''' </summary>
+	Public Overrides Function MouseDown (button As Byte, fingers() As MouseState) As Boolean
+		MyBase.MouseDown(button,fingers)
+		Return True
+	End Function
+	
+	Public Overrides Function MouseUp (button As Byte, fingers() As MouseState) As Boolean
+		MyBase.MouseUp(button,fingers)
+		Return True
+	End Function
+	
+	Public Overrides Function MouseMove (button As Byte, fingers() As MouseState) As Boolean
+		MyBase.MouseMove(button,fingers)
+
+		Return True
+	End Function
+	
+	
+	Public Overrides Sub Dispose()
+		MyBase.Dispose
+		gTitle.Dispose
+		gVersion.Dispose
+		gStatus.Dispose
+
+		osmlogo = Nothing
+		wmlogo = Nothing
+		' cards is Nothing once a card has been chosen, so the guard skips it then.
+		If Not cards Is Nothing Then cards.Dispose()
+	End Sub
+	
+
+	''' <summary>
+	''' Choosing a card ends the splash: the name is stored, the cards zone is removed and released,
+	''' and SplashTimeout is raised.
+	''' </summary>
+	Private Sub cards_CardSelected (crd As String) Handles cards.CardSelected
+		card = crd
+		RemoveZone(cards.Name)
+		cards = Nothing
+		RaiseEvent SplashTimeout(me)
+	End Sub
+	
+
+	''' <summary>
+	''' The setter is empty, so assigned sizes are ignored and the base size stays.
+	''' </summary>
+	Public overrides Property GraphicsSize As Size
+		Get
+			Return MyBase.GraphicsSize
+		End Get
+		Set (value as Size)
+		End Set
+	End Property
+	
+	
+End Class
