@@ -9,7 +9,7 @@ Module Helper
     ''' Folder of the running assembly, taken from its CodeBase; getFile and getImage resolve
     ''' relative to it.
     ''' </summary>
-    Public ApplicationPath As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+    Public ApplicationPath As String = Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).LocalPath)
     Public Storage As String = "\"
     Public AppData As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
     Public ApplicationData As String = Path.Combine(AppData, "ZenvoRo")
@@ -31,7 +31,7 @@ Module Helper
         Const DEVICEOUTPUTSIZE As Integer = 20
         Dim DeviceOutput(DEVICEOUTPUTSIZE - 1) As Byte
         Dim OutputSize As UInteger = DEVICEOUTPUTSIZE
-        GetDeviceUniqueID(AppData, AppDataSize, 1, DeviceOutput, OutputSize)
+        CoreDll.GetDeviceUniqueID(AppData, AppDataSize, 1, DeviceOutput, OutputSize)
 
         Dim DeviceId As String = ""
         Dim tmp As String = ""
@@ -49,6 +49,48 @@ Module Helper
 
     Public Function toRad(ByVal deg As Double) As Double
         Return deg * Math.PI / 180.0
+    End Function
+
+    ''' <summary>
+    ''' This is the build for the program's own website, with updates, registration and donations;
+    ''' the Windows Marketplace build, which leaves them out, sets this to True.
+    ''' </summary>
+    Public Const isMarketPlace As Boolean = False
+
+    ''' <summary>
+    ''' A beta build shows a red note in the top left corner of the screen.
+    ''' </summary>
+    Public Const isBETA As Boolean = False
+
+    ''' <summary>
+    ''' Great-circle distance in km (haversine, mean earth radius 6371 km); one degree of latitude
+    ''' gives about 111.2 km.
+    ''' </summary>
+    Public Function getDistance(ByVal posa As Coordinates, ByVal posb As Coordinates) As Double
+        Dim dLat As Double = toRad(posb.Latitude) - toRad(posa.Latitude)
+        Dim dLon As Double = toRad(posb.Longitude) - toRad(posa.Longitude)
+        Dim a As Double = Math.Sin(dLat / 2) ^ 2 + Math.Cos(toRad(posa.Latitude)) * Math.Cos(toRad(posb.Latitude)) * Math.Sin(dLon / 2) ^ 2
+        Return 6371 * 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
+    End Function
+
+    ''' <summary>
+    ''' Writes obj to the file as XML (XmlSerializer), replacing what the file held.
+    ''' </summary>
+    Public Sub ObjectToXml(ByVal obj As Object, ByVal filename As String)
+        Using sw As New StreamWriter(filename, False, Encoding.UTF8)
+            Dim ser As New Xml.Serialization.XmlSerializer(obj.GetType())
+            ser.Serialize(sw, obj)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reads an object of the given type back from a file that ObjectToXml wrote.
+    ''' </summary>
+    Public Function ObjectFromXml(ByVal filename As String, ByVal type As Type) As Object
+        Using sr As New StreamReader(filename, Encoding.UTF8)
+            Dim ser As New Xml.Serialization.XmlSerializer(type)
+            Return ser.Deserialize(sr)
+        End Using
     End Function
 
 
@@ -146,7 +188,9 @@ Module Helper
     ''' <summary>
     ''' Resets the system idle timer, which keeps the device from suspending during activity.
     ''' </summary>
-    Public Declare Sub IdleTimerReset Lib "coredll.dll" Alias "SystemIdleTimerReset" ()
+    Public Sub IdleTimerReset()
+        CoreDll.SystemIdleTimerReset()
+    End Sub
 
     Public Declare Auto Function ShellExecuteEx Lib "Shell32" (ByRef lpExecInfo As SHELLEXECUTEINFO) As Boolean
 

@@ -1109,7 +1109,7 @@ Partial Public Class MapZone
     ''' message.
     ''' </summary>
     Private Sub fbWorker_GotFeedbackResponse(ByVal txt As String) Handles fbWorker.GotFeedbackResponse
-        MsgBox(trans.map.messages.altalix & vbCrLf & txt, 64, trans.map.messages.answer)
+        MsgBox(trans.map.messages.robert & vbCrLf & txt, 64, trans.map.messages.answer)
     End Sub
 
     Private Sub zFeedback_FeedbackClosed() Handles zFeedback.FeedbackClosed

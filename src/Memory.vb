@@ -44,11 +44,11 @@ Module Memory
         Dim ramPages As UInteger
         Dim pageSize As UInteger
         Dim rv As Integer
-        rv = GetSystemMemoryDivision(storePages, ramPages, pageSize)
+        rv = CoreDll.GetSystemMemoryDivision(storePages, ramPages, pageSize)
 
         ' Get the system's memory status
         Dim ms As New MEMORYSTATUS
-        GlobalMemoryStatus(ms)
+        CoreDll.GlobalMemoryStatus(ms)
         Return ms
     End Function
 

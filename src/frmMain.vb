@@ -130,7 +130,7 @@ Partial Public Class frmMain
     Me.ControlBox = True
     Me.MinimizeBox = True
     Me.MaximizeBox = True
-    ShowWindow(Me.Handle, SW_MINIMIZED)
+    CoreDll.ShowWindow(Me.Handle, SW_MINIMIZED)
     If BACKLIGHT Then
       PowerManagement.EnablePowerManagement()
       BACKLIGHT = False

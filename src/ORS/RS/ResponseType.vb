@@ -60,7 +60,7 @@ Namespace ORS.RS
 			End Set
 		End Property
 	
-		<System.Xml.Serialization.XmlElementAttribute("DetermineRouteResponse", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+		<System.Xml.Serialization.XmlElementAttribute("DetermineRouteResponse")>  _
 		Public Property _Item() As DetermineRouteResponseType
 			Get
 				Return Me.__Item
