@@ -11,6 +11,11 @@ Public Class BookmarkElement
     Private penGray As New Pen(Color.DarkGray, 2)
     Private brushYellow As New SolidBrush(Color.Yellow)
     Public Event Clicked(ByVal sender As BookmarkElement)
+
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+    End Sub
+
     ''' <summary>
     ''' Set stores the map point shifted back by Correction so the Zone holds the top-left corner.
     ''' Get returns that shifted corner: setting (100,50) with Correction (8,8) reads back (92,42).
@@ -78,10 +83,13 @@ Public Class BookmarkElement
         End If
     End Sub
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize()
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 
     ''' <summary>

@@ -27,6 +27,18 @@ Public Class CfgListZone
     Public ShowStars As Boolean
 
     ''' <summary>
+    ''' As ListZone: empty, no press in progress, the slider stopped and ticking every 50 ms.
+    ''' </summary>
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+        lstitems = New List(Of CfgListEntryZone)
+        pg = New Pen(Color.Gray, 1)
+        slider = New Windows.Forms.Timer
+        slider.Interval = 50
+        firstY = -1
+    End Sub
+
+    ''' <summary>
     ''' Renders every row into one bitmap tall enough for all of them, so scrolling only moves
     ''' window over it.
     ''' </summary>
@@ -39,7 +51,7 @@ Public Class CfgListZone
                 If (Me.memBmp Is Nothing) Then
                     Me.memBmp = New Bitmap(Me.GraphicsSize.Width, Me.GraphicsSize.Height)
                 End If
-                Me.memGr = Graphics.FromImage(Me.memBmp)
+                Me.memGr = GraphicsExtension.FromImage(Me.memBmp)
             End If
 
             Dim gTitle As New GraphicText(New Point(0, 0), Color.Black, 8.0!, FontStyle.Bold)
@@ -60,7 +72,7 @@ Public Class CfgListZone
             Me.memBmp.Dispose()
 
             Me.memBmp = New Bitmap((Me.Zone.Width - 2), (Me.entryheight * Me.lstitems.Count))
-            Me.memGr = Graphics.FromImage(Me.memBmp)
+            Me.memGr = GraphicsExtension.FromImage(Me.memBmp)
         End If
 
         For I As Integer = 0 To (Me.lstitems.Count - 1)

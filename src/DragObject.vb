@@ -14,6 +14,10 @@ Public Class DragObject
     Public LockY As Boolean
     Public LockX As Boolean
 
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+    End Sub
+
     ''' <summary>
     ''' The press is always claimed by returning True; only when the base class does not handle it
     ''' does a drag start from the finger's position.

@@ -66,10 +66,13 @@ Public Class GpsElement
 
     End Sub
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize()
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 
     Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)

@@ -39,10 +39,13 @@ Public Class GsmElement
         End If
     End Sub
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 
     ''' <summary>

@@ -34,6 +34,18 @@ Public Class ListZone
     Public ShowStars As Boolean
 
     ''' <summary>
+    ''' The list starts empty, with no press in progress and the slider stopped; the slider ticks
+    ''' every 50 ms while a flick coasts.
+    ''' </summary>
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+        lstitems = New List(Of ListEntryZone)
+        slider = New Timer
+        slider.Interval = 50
+        firstY = -1
+    End Sub
+
+    ''' <summary>
     ''' The row height is measured once from sample bold text as twice its height plus 6: text 12 px
     ''' high gives 30 px rows. The bitmap is then sized to the zone width less 2 by rows × count,
     ''' and every row is re-rendered into it.
@@ -45,7 +57,7 @@ Public Class ListZone
                 If memBmp Is Nothing Then
                     memBmp = New Bitmap(GraphicsSize.Width, GraphicsSize.Height)
                 End If
-                memGr = Graphics.FromImage(memBmp)
+                memGr = GraphicsExtension.FromImage(memBmp)
             End If
 
             Dim obs As GraphicText = New GraphicText(New Point(0, 0), Color.Black, 8, FontStyle.Bold)
@@ -62,7 +74,7 @@ Public Class ListZone
 
             memBmp.Dispose()
             memBmp = New Bitmap(Zone.Width - 2, entryheight * lstitems.Count)
-            memGr = Graphics.FromImage(memBmp)
+            memGr = GraphicsExtension.FromImage(memBmp)
         End If
 
         ' Each row's Zone is placed in bitmap coordinates, stacked from the top: with 30 px rows,

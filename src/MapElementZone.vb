@@ -6,6 +6,14 @@ Public Class MapElementZone
     Public Image As Microsoft.Drawing.IImage
     Public Correction As Point
 Public Visible As Boolean
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+    End Sub
+
     Protected Overridable Sub Draw(ByRef gr As Graphics)
         If Not Visible Then Exit Sub
         ' Draws the image with its top-left shifted back by Correction from the zone position,

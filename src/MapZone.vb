@@ -170,10 +170,17 @@ Partial Public Class MapZone
     Private distance As New Point
     Private showDist As Double = 0
 
-    Public Overrides ReadOnly Property GraphicsSize() As Size
+    ''' <summary>
+    ''' The map fills the drawing area, so its zone follows the size.
+    ''' </summary>
+    Public Overrides Property GraphicsSize() As Size
         Get
             Return MyBase.GraphicsSize
         End Get
+        Set(ByVal value As Size)
+            MyBase.GraphicsSize = value
+            Me.Zone = New Rectangle(New Point(0, 0), value)
+        End Set
     End Property
 
     ''' <summary>
@@ -419,7 +426,7 @@ Partial Public Class MapZone
     Private Sub zoomInAnimation(ByVal factor As Int32)
         Me.blockUpdates = True
         If Me.zoomBmp Is Nothing Then Me.zoomBmp = New Bitmap(Me.memBmp.Width, Me.memBmp.Height)
-        If Me.zoomGr Is Nothing Then Me.zoomGr = Graphics.FromImage(Me.zoomBmp)
+        If Me.zoomGr Is Nothing Then Me.zoomGr = GraphicsExtension.FromImage(Me.zoomBmp)
         Dim i As Int32
         For i = 0 To factor - 1
             Dim src As New Rectangle(0, 0, Me.memBmp.Width / 2, Me.memBmp.Height / 2)
@@ -442,7 +449,7 @@ Partial Public Class MapZone
     Private Sub zoomOutAnimation(ByVal factor As Int32)
         Me.blockUpdates = True
         If Me.zoomBmp Is Nothing Then Me.zoomBmp = New Bitmap(Me.memBmp.Width, Me.memBmp.Height)
-        If Me.zoomGr Is Nothing Then Me.zoomGr = Graphics.FromImage(Me.zoomBmp)
+        If Me.zoomGr Is Nothing Then Me.zoomGr = GraphicsExtension.FromImage(Me.zoomBmp)
         Dim dst As Graphics = Graphics.FromImage(Me.zoomBmp)
         Dim i As Int32
         For i = 0 To factor - 1
@@ -1967,6 +1974,13 @@ Partial Public Class MapZone
 
 
     ''' <summary>
+    ''' Shows the zoom control again; removeControls is the counterpart.
+    ''' </summary>
+    Private Sub addControls()
+        Me.zZoom.Visible = True
+    End Sub
+
+    ''' <summary>
     ''' Only the zoom control is hidden here; addControls is the counterpart.
     ''' </summary>
     Private Sub removeControls()
@@ -2492,6 +2506,54 @@ Partial Public Class MapZone
 
     Private Sub myTiles_StatsChanged() Handles myTiles.StatsChanged
         Me.RedrawRequest()
+    End Sub
+
+    ''' <summary>
+    ''' After a drag is released while moving, the map glides on by dx and dy per tick, losing a
+    ''' fifth of its speed each tick. Once it stands still it settles like a release without
+    ''' movement: the view center becomes Coords and the tiles for it load.
+    ''' </summary>
+    Private Sub dragTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.dc += 1
+        Me.dx = Me.dx * 4 \ 5
+        Me.dy = Me.dy * 4 \ 5
+        If Me.dx <> 0 OrElse Me.dy <> 0 Then
+            Me.moveMap(Me.dx, Me.dy)
+        Else
+            Me.dragTimer.Enabled = False
+            Me.mapMoving = False
+            Me.dc = 0
+            Me.Coords = New Coordinates(Me.viewCoordsCenter)
+            Me.disposeZoomBmp()
+            Me.getTiles(Me.myZoom, Me.viewCoordsCenter)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shifts the shown tiles by (x, y) pixels and recomputes the view corners from them. Tiles are
+    ''' fetched anew only when part of the screen is left uncovered.
+    ''' </summary>
+    Private Sub moveMap(ByVal x As Int32, ByVal y As Int32)
+        For Each t As Tile In Me.TilesList
+            t.Location = New Point(t.Location.X + x, t.Location.Y + y)
+            Me.myTiles.adjustTileCutout(t, Me.Zone.Size)
+        Next
+        Me.CalculateViewCoords()
+        If Me.isGetTilesNecessary() Then Me.getTiles(Me.myZoom, Me.viewCoordsCenter)
+        Me.lastHash = ""
+        Me.ImmediateRedrawRequest()
+    End Sub
+
+    ''' <summary>
+    ''' Once a minute, while downloads are allowed, the usage statistics go to the server with the
+    ''' map position.
+    ''' </summary>
+    Private Sub fbTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.cfgDownloads AndAlso Me.Coords IsNot Nothing Then
+            Me.fbWorker.Latitude = Me.Coords.Latitude
+            Me.fbWorker.Longitude = Me.Coords.Longitude
+            Me.fbWorker.SendUsage()
+        End If
     End Sub
 
     ''' <summary>

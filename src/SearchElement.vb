@@ -9,6 +9,11 @@ Public Class SearchElement
     Inherits MapElementZone
 
     Public Event Clicked(ByVal sender As SearchElement)
+
+    Public Sub New(ByVal n As String)
+        MyBase.New(n)
+    End Sub
+
     ''' <summary>
     ''' Set subtracts Correction, so Get returns the shifted top-left corner and not the value that
     ''' was set.
@@ -28,10 +33,13 @@ Public Class SearchElement
         End If
     End Sub
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 
     Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)

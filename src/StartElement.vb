@@ -8,10 +8,13 @@ Imports System.Drawing
 Public Class StartElement
     Inherits MapElementZone
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize()
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 
 

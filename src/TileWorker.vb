@@ -276,7 +276,7 @@ Partial Public Class TileWorker
             ' Deleting first avoids leaving trailing bytes from a longer, older file, because
             ' OpenOrCreate does not truncate.
             If File.Exists(filename) Then File.Delete(filename)
-            Dim newFile As New FileStream(filename, FileMode.OpenOrCreate, FileAccess.Write)
+            Dim newFile As New FileStream(filename, FileMode.OpenOrCreate, IO.FileAccess.Write)
             ' A VB array bound of 4096 gives 4097 bytes, and the loop copies chunks of up to
             ' that size until Read returns 0.
             Dim data(4096) As Byte
@@ -648,6 +648,46 @@ Partial Public Class TileWorker
         ul = Helper.TileToWorldPos(tileID, zoom)
         lr = Helper.TileToWorldPos(New Point(tileID.X + 1, tileID.Y + 1), zoom)
         Return New Point(CInt(scr.Width / 2 - (256 / (lr.Longitude - ul.Longitude) * (coords.Longitude - ul.Longitude))), CInt(scr.Height / 2 - ((256 / (ul.Latitude - lr.Latitude) * (ul.Latitude - coords.Latitude)))))
+    End Function
+
+    ''' <summary>
+    ''' Sets the part of the tile that lies on the screen (Cutout, in tile pixels) and where that
+    ''' part is drawn (viewLocation), from the tile's screen Location. A tile entirely off the screen
+    ''' gets an empty cutout. For example, a tile at (-100, 50) on a 240x320 screen shows its pixels
+    ''' 100..255 across and 0..255 down, drawn at (0, 50).
+    ''' </summary>
+    Public Sub adjustTileCutout(ByVal t As Tile, ByVal scr As Size)
+        Dim c As Rectangle = Rectangle.Intersect(New Rectangle(0, 0, 256, 256), New Rectangle(-t.Location.X, -t.Location.Y, scr.Width, scr.Height))
+        If c.Width <= 0 OrElse c.Height <= 0 Then c = New Rectangle(0, 0, 0, 0)
+        t.Cutout = c
+        t.viewLocation = New Point(t.Location.X + c.X, t.Location.Y + c.Y)
+    End Sub
+
+    ''' <summary>
+    ''' Stands in for a tile that is not in the cache: the matching part of the nearest cached tile
+    ''' of a lower zoom, enlarged to 256x256, or a light gray tile when there is none.
+    ''' </summary>
+    Private Function getReplacementTile(ByVal zoom As Integer, ByVal tileId As Point) As Bitmap
+        Dim bmp As New Bitmap(256, 256)
+        Using gr As Graphics = Graphics.FromImage(bmp)
+            gr.Clear(Color.LightGray)
+            Try
+                Dim m As New MatchingTile()
+                m.zoom = zoom
+                m.p = tileId
+                m.rect = New Rectangle(0, 0, 256, 256)
+                m = searchMatchingTile(m)
+                If m.str.Length > 0 AndAlso isTileInCache(m.zoom, m.p) Then
+                    m = translateMTstr(m)
+                    Using parent As New Bitmap(New MemoryStream(File.ReadAllBytes(getCachedTile(m.zoom, m.p))))
+                        gr.DrawImage(parent, New Rectangle(0, 0, 256, 256), m.rect, GraphicsUnit.Pixel)
+                    End Using
+                End If
+            Catch ex As Exception
+                RaiseEvent Log(ex.ToString.Replace(vbCrLf, " | "))
+            End Try
+        End Using
+        Return bmp
     End Function
 
     Public Function WorldPosToTile(ByRef coords As Coordinates, ByVal zoom As Integer) As Point

@@ -23,6 +23,17 @@ Public Class WindowZone : Inherits ZoneGUI
         Me.Zone.Height = titleSize.Height + 10
         centerWindow()
     End Sub
+    ''' <summary>
+    ''' Draws the window, a rounded panel over a copy of what lies beneath with the title at its top
+    ''' left, into the zone's memory bitmap, which paintMemoryBitmap then paints on every frame.
+    ''' </summary>
+    Protected Sub windowRender(ByRef gr As Graphics, ByRef bmp As Bitmap)
+        recreateMemoryGraphics()
+        useBackground(gr)
+        memGr.DrawRoundedRectangle(Color.Gray, Color.WhiteSmoke, Zone, New Size(20, 20))
+        gTitle.Location = New Point(Zone.X + 5, Zone.Y + 5)
+        gTitle.Render(memGr)
+    End Sub
     Public Overrides Sub Dispose()
         MyBase.Dispose()
         gTitle.Dispose()

@@ -38,6 +38,16 @@ Partial Public Class ZoneGUI
     ''' </summary>
     Public Shared Trans As Translation.translation
 
+    Public Sub New()
+        Zones = New List(Of ZoneGUI)
+        NoPrio = New List(Of ZoneGUI)
+    End Sub
+
+    Public Sub New(ByVal n As String)
+        Me.New()
+        Name = n
+    End Sub
+
     Public Overridable ReadOnly Property ZoneHash() as String
         Get
             ' Fields joined without separators, e.g. zone (0,10,240,40) on 240x320 gives
@@ -52,7 +62,7 @@ Partial Public Class ZoneGUI
     Public Sub recreateMemoryGraphics()
         If ((memBmp Is Nothing) Or (memGr Is Nothing)) Then
             memBmp = new Bitmap(GraphicsSize.Width, GraphicsSize.Height)
-            memGr = Graphics.FromImage(memBmp)
+            memGr = GraphicsExtension.FromImage(memBmp)
         Else
             If Not (memBmp.Width = GraphicsSize.Width) Or Not (memBmp.Height = GraphicsSize.Height) Then
                 ' Graphics is disposed before the bitmap it draws on.
@@ -60,7 +70,7 @@ Partial Public Class ZoneGUI
                 memBmp.Dispose()
 
                 memBmp = new Bitmap(GraphicsSize.Width, GraphicsSize.Height)
-                memGr = Graphics.FromImage(memBmp)
+                memGr = GraphicsExtension.FromImage(memBmp)
             End If
         End If
     End Sub
@@ -195,6 +205,41 @@ Partial Public Class ZoneGUI
             End If
         Next
 
+        Return False
+    End Function
+    ''' <summary>
+    ''' A second finger is down: offered like a move, to the children under the finger that moved.
+    ''' </summary>
+    Public Overridable Function PinchEvent(ByVal button As Byte, ByVal fingers() As ZenvoRo.MouseState) As Boolean
+        NoPrio.Clear()
+        For i = 0 To (Zones.Count - 1)
+            If Zones(i).PrioritizeEvents Then
+                If Zones(i).Zone.Contains(fingers(button).Position) AndAlso Zones(i).PinchEvent(button, fingers) Then Return True
+            Else
+                NoPrio.Add(Zones(i))
+            End If
+        Next
+        For i = 0 To (NoPrio.Count - 1)
+            If NoPrio(i).Zone.Contains(fingers(button).Position) AndAlso NoPrio(i).PinchEvent(button, fingers) Then Return True
+        Next
+        Return False
+    End Function
+    ''' <summary>
+    ''' No second finger is down (any more): offered like a key, to every child, so the one that
+    ''' took the pinch hears its end wherever the fingers are.
+    ''' </summary>
+    Public Overridable Function PinchEventStopped(ByVal button As Byte, ByVal fingers() As ZenvoRo.MouseState) As Boolean
+        NoPrio.Clear()
+        For i = 0 To (Zones.Count - 1)
+            If Zones(i).PrioritizeEvents Then
+                If Zones(i).PinchEventStopped(button, fingers) Then Return True
+            Else
+                NoPrio.Add(Zones(i))
+            End If
+        Next
+        For i = 0 To (NoPrio.Count - 1)
+            If NoPrio(i).PinchEventStopped(button, fingers) Then Return True
+        Next
         Return False
     End Function
     ''' <summary>

@@ -16,6 +16,18 @@ Public Class FollowMeZone
     Private Correction As System.Drawing.Point
     Private ImgSize As Size
 
+    ''' <summary>
+    ''' A button without a title that shows the follow-me picture; the map lays it out and shows it
+    ''' once the user leaves follow mode.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New("followme", "")
+        Image = Helper.getPNGImage("followme.png")
+        Dim info As ImageInfo
+        Image.GetImageInfo(info)
+        ImgSize = New Size(info.Width, info.Height)
+    End Sub
+
     Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
         If Visible Then
             ' The cache is redrawn only when ZoneHash changes; useBackground is called before the
@@ -63,9 +75,12 @@ Public Class FollowMeZone
         If Visible Then Return MyBase.DoubleClick(button, fingers) Else Return False
     End Function
 
-    Public Overrides ReadOnly Property GraphicsSize() As System.Drawing.Size
+    Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize
         End Get
+        Set(ByVal value As System.Drawing.Size)
+            MyBase.GraphicsSize = value
+        End Set
     End Property
 End Class

@@ -334,6 +334,50 @@ Partial Public Class frmMain
 
   Private Delegate Sub hideSplashDelegate()
 
+  ''' <summary>
+  ''' Loads languages\default.xml, writing it from the built-in translation when it is missing or
+  ''' unreadable, sets the version (also as the config key "version" that the map reads), shows the
+  ''' splash and then allows resizing, so that memBmp exists before the first paint.
+  ''' </summary>
+  Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Directory.CreateDirectory(Path.Combine(Helper.ApplicationData, "languages"))
+    Try
+      loadDefaultTranslationFile()
+    Catch ex As Exception
+      generateDefaultTranslationFile()
+    End Try
+
+    version = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version
+    cfg.Save("version", version.ToString())
+    gText.AddLine("BETA " & version.ToString())
+
+    zGUI.MainForm = Me
+    Dim zSplash As New SplashZone("splash", version.ToString())
+    AddHandler zSplash.SplashTimeout, AddressOf zSplash_Timeout
+    zGUI.AddZone(zSplash)
+
+    frmResizeAllowed = True
+    zGUI.GraphicsSize = New Size(Me.Width, Me.Height)
+    switchOrientation()
+  End Sub
+
+  ''' <summary>
+  ''' Replaces the splash by the map. The map is created only now, after the translation is loaded,
+  ''' because its zones take their texts from it; processConfig then reads the settings and loads
+  ''' the tiles.
+  ''' </summary>
+  Private Sub hideSplash()
+    If InvokeRequired Then
+      BeginInvoke(New hideSplashDelegate(AddressOf hideSplash))
+    Else
+      zMap = New MapZone("map")
+      AddHandler zMap.ExitRequest, AddressOf shutdownApp
+      zGUI.AddZone(zMap)
+      zMap.processConfig()
+      refreshForm()
+    End If
+  End Sub
+
   Private Delegate Sub shutdownAppDelegate()
   ''' <summary>
   ''' Re-posts itself to the UI thread when called from another thread; DoEvents flushes pending
@@ -410,7 +454,7 @@ Partial Public Class frmMain
     Helper.IdleTimerReset()
 
     ' Switch memGr to Bitmap
-    memGr = Graphics.FromImage(memBmp)
+    memGr = GraphicsExtension.FromImage(memBmp)
 
     Try
       zGUI.Render(memGr, memBmp)

@@ -1,9 +1,10 @@
 ' Stand-in for the GPS intermediate driver API of Windows Mobile (Gps, GpsPosition,
 ' GpsDeviceState and their events). There is no GPS device here: once opened, Gps reports the
 ' device as on and then replays the positions of the text file that the environment variable
-' ZENVORO_GPS names, one a second. Each line holds "latitude longitude" and optionally altitude in
-' metres, heading in degrees, speed in knots, satellites used and satellites in view; a missing
-' value is reported as not valid. Lines starting with # are skipped.
+' ZENVORO_GPS names, one a second, on the thread that opened it. Each line holds "latitude
+' longitude" and optionally altitude in metres, heading in degrees, speed in knots, satellites
+' used and satellites in view; a missing value is reported as not valid. Lines starting with #
+' are skipped.
 Imports System.Globalization
 Imports System.IO
 Imports System.Threading
@@ -14,7 +15,14 @@ Namespace Utilities
         Public Latitude, Longitude, SeaLevelAltitude, Heading, Speed As Double
         Public SatelliteCount, SatellitesInViewCount As Integer
         Public Time As DateTime
-        Public LatitudeValid, LongitudeValid, SeaLevelAltitudeValid, HeadingValid, SpeedValid, SatelliteCountValid, SatellitesInViewCountValid, TimeValid As Boolean
+        Public Property LatitudeValid As Boolean
+        Public Property LongitudeValid As Boolean
+        Public Property SeaLevelAltitudeValid As Boolean
+        Public Property HeadingValid As Boolean
+        Public Property SpeedValid As Boolean
+        Public Property SatelliteCountValid As Boolean
+        Public Property SatellitesInViewCountValid As Boolean
+        Public Property TimeValid As Boolean
 
         Public ReadOnly Property LatitudeInDegreesMinutesSeconds As DegreesMinutesSeconds
             Get
@@ -60,6 +68,7 @@ Namespace Utilities
         Public Event DeviceStateChanged(ByVal sender As Object, ByVal args As DeviceStateChangedEventArgs)
 
         Private _opened As Boolean
+        Private ctx As SynchronizationContext
 
         Public ReadOnly Property Opened As Boolean
             Get
@@ -70,6 +79,7 @@ Namespace Utilities
         Public Sub Open()
             If _opened Then Return
             _opened = True
+            ctx = SynchronizationContext.Current
             Dim th As New Thread(AddressOf Replay)
             th.IsBackground = True
             th.Start()
@@ -83,16 +93,25 @@ Namespace Utilities
             Dim state As New GpsDeviceState
             state.DeviceState = 1
             state.ServiceState = 1
-            RaiseEvent DeviceStateChanged(Me, New DeviceStateChangedEventArgs(state))
+            Raise(Sub() RaiseEvent DeviceStateChanged(Me, New DeviceStateChangedEventArgs(state)))
             Dim file As String = Environment.GetEnvironmentVariable("ZENVORO_GPS")
             If String.IsNullOrEmpty(file) OrElse Not IO.File.Exists(file) Then Return
             For Each line As String In IO.File.ReadAllLines(file)
                 If Not _opened Then Return
                 Dim v() As String = line.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                 If v.Length < 2 OrElse v(0).StartsWith("#") Then Continue For
-                RaiseEvent LocationChanged(Me, New LocationChangedEventArgs(ParsePosition(v)))
+                Dim args As New LocationChangedEventArgs(ParsePosition(v))
+                Raise(Sub() RaiseEvent LocationChanged(Me, args))
                 Thread.Sleep(1000)
             Next
+        End Sub
+
+        ''' <summary>
+        ''' The events reach the thread that opened the device (the form's), as the program's handlers
+        ''' touch its zones.
+        ''' </summary>
+        Private Sub Raise(ByVal a As Action)
+            If ctx Is Nothing Then a() Else ctx.Post(Sub(o) a(), Nothing)
         End Sub
 
         Private Shared Function ParsePosition(ByVal v() As String) As GpsPosition
