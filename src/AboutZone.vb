@@ -214,4 +214,34 @@ Public Class AboutZone
         End If
     End Sub
 
+    ''' <summary>
+    ''' A window over the whole height: the text lines under the title, the download bar under them
+    ''' while an update downloads, then the buttons two to a row, updates and register (where this
+    ''' build has them) above feedback and close.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        preRender(gr, bmp)
+        Zone.Height = GraphicsSize.Height
+        centerWindow()
+        If lastHash <> ZoneHash Then
+            windowRender(gr, bmp)
+            gText.Location = New Point(Zone.X + 5, gTitle.Location.Y + titleSize.Height + 5)
+            gText.Render(memGr)
+            Dim y As Integer = gText.Location.Y + gText.getSize(gr).Height + 5
+            Dim w As Integer = CInt((Zone.Width - 15) / 2)
+            zProgress.Zone = New Rectangle(Zone.X + 5, y, Zone.Width - 10, titleSize.Height \ 2)
+            If downloadingCab Then y += zProgress.Zone.Height + 5
+            If Not Helper.isMarketPlace Then
+                zUpdate.Zone = New Rectangle(Zone.X + 5, y, w, titleSize.Height)
+                zRegister.Zone = New Rectangle(Zone.X + 10 + w, y, w, titleSize.Height)
+                y += titleSize.Height + 5
+            End If
+            zFeedback.Zone = New Rectangle(Zone.X + 5, y, w, titleSize.Height)
+            zClose.Zone = New Rectangle(Zone.X + 10 + w, y, w, titleSize.Height)
+            lastHash = ZoneHash
+        End If
+        paintMemoryBitmap(gr)
+        MyBase.Render(gr, bmp)
+    End Sub
+
 End Class

@@ -12,8 +12,13 @@ Public Class BookmarkElement
     Private brushYellow As New SolidBrush(Color.Yellow)
     Public Event Clicked(ByVal sender As BookmarkElement)
 
+    ''' <summary>
+    ''' The star is 16 px wide, centred on the bookmark's point.
+    ''' </summary>
     Public Sub New(ByVal n As String)
         MyBase.New(n)
+        Zone.Size = New Size(16, 16)
+        Correction = New Point(8, 8)
     End Sub
 
     ''' <summary>

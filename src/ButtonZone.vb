@@ -66,4 +66,28 @@ Public Class ButtonZone
 
 #End Region
 
+    ''' <summary>
+    ''' The zone grows to hold the title with 5 px around it. A button is a light panel with a
+    ''' raised bevel, sunken while pushed; the simple design of menu entries has no panel and only
+    ''' gets a frame while pushed. The title is centred.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        Dim s As Size = gTitle.getSize(gr)
+        Zone.Width = Math.Max(Zone.Width, s.Width + 10)
+        Zone.Height = Math.Max(Zone.Height, s.Height + 10)
+        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
+        If Not simpleDesign Then
+            gr.FillRectangle(bw, Zone)
+            gr.DrawLine(If(pushed, pb, pw), Zone.X, Zone.Y, r, Zone.Y)
+            gr.DrawLine(If(pushed, pb, pw), Zone.X, Zone.Y, Zone.X, b)
+            gr.DrawLine(If(pushed, pw, pb), Zone.X, b, r, b)
+            gr.DrawLine(If(pushed, pw, pb), r, Zone.Y, r, b)
+        ElseIf pushed Then
+            gr.DrawRectangle(pb, Zone.X, Zone.Y, Zone.Width - 1, Zone.Height - 1)
+        End If
+        gTitle.Location = New Point(CInt(Zone.X + (Zone.Width - s.Width) / 2), CInt(Zone.Y + (Zone.Height - s.Height) / 2))
+        gTitle.Render(gr)
+        MyBase.Render(gr, bmp)
+    End Sub
+
 End Class

@@ -15,6 +15,7 @@ Public Class CardsZone
 #Region " Events "
 
     Public Event CardSelected(ByVal crd As String)
+    Private buttons As New List(Of ButtonZone)
 
 #End Region
 
@@ -28,13 +29,16 @@ Public Class CardsZone
         For i As Integer = 0 To sz.Count - 1
             bsi = New ButtonZone("\" & sz(i) & "\", sz(i))
             AddHandler bsi.Clicked, AddressOf buttonClick
+            buttons.Add(bsi)
             AddZone(bsi)
         Next
         bsi = New ButtonZone("\", ZoneGUI.Trans.cards.device)
         AddHandler bsi.Clicked, AddressOf buttonClick
+        buttons.Add(bsi)
         AddZone(bsi)
         bsi = New ButtonZone(Helper.ApplicationPath, ZoneGUI.Trans.cards.application)
         AddHandler bsi.Clicked, AddressOf buttonClick
+        buttons.Add(bsi)
         AddZone(bsi)
     End Sub
 
@@ -62,5 +66,24 @@ Public Class CardsZone
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' A window as tall as its title and the storage buttons, which are stacked under the title
+    ''' across its width, centred on the screen.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        preRender(gr, bmp)
+        Zone.Height = titleSize.Height + 10 + buttons.Count * (titleSize.Height + 5) + 5
+        centerWindow()
+        If lastHash <> ZoneHash Then
+            windowRender(gr, bmp)
+            For i As Integer = 0 To buttons.Count - 1
+                buttons(i).Zone = New Rectangle(Zone.X + 5, gTitle.Location.Y + titleSize.Height + 5 + i * (titleSize.Height + 5), Zone.Width - 10, titleSize.Height)
+            Next
+            lastHash = ZoneHash
+        End If
+        paintMemoryBitmap(gr)
+        MyBase.Render(gr, bmp)
+    End Sub
 
 End Class

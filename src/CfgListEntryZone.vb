@@ -81,4 +81,33 @@ Public Class CfgListEntryZone
         Me.pg.Dispose()
         Me.by.Dispose()
     End Sub
+    ''' <summary>
+    ''' Draws the row in the list's bitmap: the bold title, a sunken bevel while selected and a
+    ''' gray line under it otherwise, and at the right end the box, filled yellow and crossed while
+    ''' on; rect is where a tap toggles it.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        gr.FillRectangle(Brushes.White, Zone)
+        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
+        If isSelected Then
+            gr.DrawLine(pb, Zone.X, Zone.Y, r, Zone.Y)
+            gr.DrawLine(pb, Zone.X, Zone.Y, Zone.X, b)
+            gr.DrawLine(pw, Zone.X, b, r, b)
+            gr.DrawLine(pw, r, Zone.Y, r, b)
+        Else
+            gr.DrawLine(pg, Zone.X, b, r, b)
+        End If
+        rect = New Rectangle(Zone.Right - Zone.Height, Zone.Y, Zone.Height, Zone.Height)
+        Dim box As Rectangle = Rectangle.Inflate(rect, -Zone.Height \ 4, -Zone.Height \ 4)
+        If isOn Then
+            gr.FillRectangle(by, box)
+            gr.DrawLine(pb, box.X + 2, box.Y + 2, box.Right - 2, box.Bottom - 2)
+            gr.DrawLine(pb, box.Right - 2, box.Y + 2, box.X + 2, box.Bottom - 2)
+        End If
+        gr.DrawRectangle(pb, box)
+        Dim s As Size = gTitle.getSize(gr)
+        gTitle.Location = New Point(Zone.X + 3, CInt(Zone.Y + (Zone.Height - s.Height) / 2))
+        gTitle.Render(gr)
+    End Sub
+
 End Class

@@ -251,4 +251,23 @@ Public Class CfgListZone
 
 
     End Sub
+    ''' <summary>
+    ''' Shows the slice of the rows' bitmap that window selects inside a gray frame, as ListZone
+    ''' does. The rows are drawn anew only when the list or its zone changed.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        gr.FillRectangle(Brushes.White, Zone)
+        If lstitems.Count > 0 Then
+            If lastHash <> ZoneHash Then
+                Refresh()
+                lastHash = ZoneHash
+            End If
+            window.Width = memBmp.Width
+            window.Height = Math.Min(Zone.Height - 2, memBmp.Height)
+            window.Y = Math.Max(0, Math.Min(window.Y, memBmp.Height - window.Height))
+            gr.DrawImage(memBmp, New Rectangle(Zone.X + 1, Zone.Y + 1, window.Width, window.Height), window, GraphicsUnit.Pixel)
+        End If
+        gr.DrawRectangle(pg, Zone.X, Zone.Y, Zone.Width - 1, Zone.Height - 1)
+    End Sub
+
 End Class

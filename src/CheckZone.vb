@@ -79,4 +79,30 @@ Public Class CheckZone
 
 #End Region
 
+    ''' <summary>
+    ''' A raised panel like a button with a sunken box at its left, crossed while Checked, and the
+    ''' title beside it. The zone grows to hold box and title with 5 px around them.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        Dim s As Size = gTitle.getSize(gr)
+        Zone.Width = Math.Max(Zone.Width, 2 * s.Height + s.Width + 10)
+        Zone.Height = Math.Max(Zone.Height, s.Height + 10)
+        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
+        gr.FillRectangle(Brushes.WhiteSmoke, Zone)
+        gr.DrawLine(pw, Zone.X, Zone.Y, r, Zone.Y)
+        gr.DrawLine(pw, Zone.X, Zone.Y, Zone.X, b)
+        gr.DrawLine(pb, Zone.X, b, r, b)
+        gr.DrawLine(pb, r, Zone.Y, r, b)
+        Dim box As New Rectangle(Zone.X + 5, CInt(Zone.Y + (Zone.Height - s.Height) / 2), s.Height, s.Height)
+        gr.FillRectangle(Brushes.White, box)
+        gr.DrawRectangle(pb, box)
+        If isChecked Then
+            gr.DrawLine(pb, box.X + 2, box.Y + 2, box.Right - 2, box.Bottom - 2)
+            gr.DrawLine(pb, box.Right - 2, box.Y + 2, box.X + 2, box.Bottom - 2)
+        End If
+        gTitle.Location = New Point(box.Right + CInt((Zone.Right - box.Right - s.Width) / 2), box.Y)
+        gTitle.Render(gr)
+        MyBase.Render(gr, bmp)
+    End Sub
+
 End Class

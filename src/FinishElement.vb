@@ -6,6 +6,10 @@ Imports System.Drawing
 Public Class FinishElement
     Inherits MapElementZone
 
+    Public Sub New()
+        LoadImage("finish.png")
+    End Sub
+
 
     Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get

@@ -10,6 +10,7 @@ Public Class GpsElement
     Inherits MapElementZone
 
     Public Sub New()
+        LoadImage("gps.png")
     End Sub
     ''' <summary>
     ''' Degrees clockwise from north (sine gives X, cosine gives Y before the flip); 999 selects the

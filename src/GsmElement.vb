@@ -17,6 +17,11 @@ Public Class GsmElement
     Private penBlue As New Pen(Color.Blue, 2)
 
     Public Event Clicked(ByVal sender As GsmElement)
+
+    Public Sub New()
+        LoadImage("gsm.png")
+    End Sub
+
     Public Property setLocation() As Point
         Set(ByVal value As Point)
             ' The set point minus Correction is stored as the Zone's top-left; Get returns that

@@ -157,4 +157,32 @@ Public Class ListEntryZone
         Me.pg.Dispose()
         Me.by.Dispose()
     End Sub
+    ''' <summary>
+    ''' Draws the row in the list's bitmap: the bold title over the text line, a sunken bevel while
+    ''' selected, a gray line under it otherwise, and, with showStar, a star at the right end that
+    ''' is filled yellow for a favorite; rect is where a tap toggles it.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        gr.FillRectangle(Brushes.White, Zone)
+        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
+        If isSelected Then
+            gr.DrawLine(pb, Zone.X, Zone.Y, r, Zone.Y)
+            gr.DrawLine(pb, Zone.X, Zone.Y, Zone.X, b)
+            gr.DrawLine(pw, Zone.X, b, r, b)
+            gr.DrawLine(pw, r, Zone.Y, r, b)
+        Else
+            gr.DrawLine(pg, Zone.X, b, r, b)
+        End If
+        If showStar Then
+            rect = New Rectangle(Zone.Right - Zone.Height, Zone.Y, Zone.Height, Zone.Height)
+            calcStar(Zone.Height / 2 - 4, New Point(rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2))
+            If isFavorite Then gr.FillPolygon(by, Star)
+            gr.DrawPolygon(pg, Star)
+        End If
+        gTitle.Location = New Point(Zone.X + 3, Zone.Y + 3)
+        gTitle.Render(gr)
+        gText.Location = New Point(Zone.X + 3, Zone.Y + 3 + gTitle.getSize(gr).Height)
+        gText.Render(gr)
+    End Sub
+
 End Class

@@ -268,4 +268,28 @@ Public Class ListZone
             Me.slider.Enabled = False
         End If
     End Sub
+    ''' <summary>
+    ''' Shows the slice of the rows' bitmap that window selects, inside a dark gray frame, with a
+    ''' gray bar at the right edge telling where the slice lies when the rows do not all fit. The
+    ''' rows are drawn anew only when the list or its zone changed.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        gr.FillRectangle(Brushes.White, Zone)
+        If lstitems.Count > 0 Then
+            If lastHash <> ZoneHash Then
+                Refresh()
+                lastHash = ZoneHash
+            End If
+            window.Width = memBmp.Width
+            window.Height = Math.Min(Zone.Height - 2, memBmp.Height)
+            window.Y = Math.Max(0, Math.Min(window.Y, memBmp.Height - window.Height))
+            gr.DrawImage(memBmp, New Rectangle(Zone.X + 1, Zone.Y + 1, window.Width, window.Height), window, GraphicsUnit.Pixel)
+            If memBmp.Height > window.Height Then
+                Dim top As Integer = Zone.Y + CInt(window.Y / memBmp.Height * Zone.Height)
+                gr.DrawLine(pg, Zone.Right - 3, top, Zone.Right - 3, top + CInt(window.Height / memBmp.Height * Zone.Height))
+            End If
+        End If
+        gr.DrawRectangle(pdg, Zone.X, Zone.Y, Zone.Width - 1, Zone.Height - 1)
+    End Sub
+
 End Class

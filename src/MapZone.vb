@@ -2386,16 +2386,21 @@ Partial Public Class MapZone
 
     ''' <summary>
     ''' Called when a tile file is ready. Every entry with that file name gets a freshly decoded
-    ''' image, and its previous image is disposed first.
+    ''' image, and its previous image is disposed first. The download ends on another thread, so
+    ''' the work is handed to the form's thread, which alone draws and changes the bitmaps.
     ''' </summary>
     Private Sub myTiles_GotTile(ByVal filename As String) Handles myTiles.GotTile
+        If Me.MainForm IsNot Nothing AndAlso Me.MainForm.InvokeRequired Then
+            Me.MainForm.BeginInvoke(New Action(Of String)(AddressOf myTiles_GotTile), filename)
+            Return
+        End If
         Dim i As Int32
         For i = 0 To Me.BitmapList.Count - 1
             If Me.BitmapList(i).Filename = filename Then
                 If Me.BitmapList(i).Image IsNot Nothing Then
                     Me.BitmapList(i).Image.Dispose()
                 End If
-                Me.BitmapList(i).Image = New Bitmap(filename)
+                Me.BitmapList(i).Image = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(filename)))
                 Me.BitmapList(i).isDownloading = False
             End If
         Next
@@ -2571,4 +2576,65 @@ Partial Public Class MapZone
         End If
         Me.RedrawRequest()
     End Sub
+#Region "Drawing"
+    ''' <summary>
+    ''' Draws the map into memBmp when it changed: the tiles' cutouts at their view locations and
+    ''' the route line over them. A zoom animation paints memBmp itself and a pinch only scales
+    ''' it, so neither redraws it. memBmp is shown magnified by the pinch factor, then the child
+    ''' zones are laid out and drawn over it.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As Graphics, ByRef bmp As Bitmap)
+        Me.recreateMemoryGraphics()
+        Me.CalculateViewCoords()
+        If Not Me.blockUpdates AndAlso Not Me.mapPinching AndAlso Me.lastHash <> Me.ZoneHash Then
+            Me.memGr.Clear(Color.LightGray)
+            For Each t As Tile In Me.TilesList
+                Dim tb As TileBitmap = Me.getBitmapForTile(t)
+                If tb IsNot Nothing AndAlso tb.Image IsNot Nothing AndAlso Not t.Cutout.IsEmpty Then
+                    Me.memGr.DrawImage(tb.Image, New Rectangle(t.viewLocation, t.Cutout.Size), t.Cutout, GraphicsUnit.Pixel)
+                End If
+            Next
+            If Me.rt IsNot Nothing AndAlso Me.rt.Line IsNot Nothing AndAlso Me.rt.Line.Count > 1 Then
+                Dim box As New Route.BBox
+                box.TopLeft = Me.viewCoordsTop
+                box.BottomRight = Me.viewCoordsBottom
+                Me.memGr.DrawLines(Me.penRed, Me.rt.getPoints(box, Me.Zone))
+            End If
+            Me.lastHash = Me.ZoneHash
+        End If
+        If Me.mPinchTmpFactor <> 1.0 Then
+            gr.DrawImage(Me.memBmp, Me.Zone, Me.mPinchSrcRect, GraphicsUnit.Pixel)
+        Else
+            Me.paintMemoryBitmap(gr)
+        End If
+        Me.layoutZones()
+        MyBase.Render(gr, bmp)
+    End Sub
+
+    ''' <summary>
+    ''' Places the controls and markers for this frame: the zoom control at the bottom right with
+    ''' the countdown bar, the scale bar and the follow-me button above it, the status lines under
+    ''' the closed menu's strip, the cross at the last touch and every marker at its coordinates.
+    ''' The scale bar gets the distance its width spans.
+    ''' </summary>
+    Private Sub layoutZones()
+        Dim w As Int32 = Me.Zone.Width, h As Int32 = Me.Zone.Height
+        Me.zZoom.Zone = New Rectangle(w \ 4, h - 35, w - w \ 4 - 5, 30)
+        Me.zZoom.Zoom = Me.myZoom
+        Me.zTimer.Zone = New Rectangle(5, Me.zZoom.Zone.Y - 15, w - 10, 10)
+        Me.zScale.Zone = New Rectangle(5, Me.zTimer.Zone.Y - 35, w \ 3, 30)
+        Me.zScale.Miles = Me.cfgMiles
+        Me.zScale.Distance = Helper.getDistance(Me.viewCoordsTop, New Coordinates(Me.viewCoordsBottom.Longitude, Me.viewCoordsTop.Latitude)) * 1000 / w * Me.zScale.Zone.Width / Me.mPinchTmpFactor
+        Me.zFollowMe.Zone = New Rectangle(w - 45, Me.zTimer.Zone.Y - 45, 40, 40)
+        Me.zStatus.Zone.Location = New Point(5, If(Me.zMenu.Visible, 0, Me.zMenu.Zone.Bottom) + 5)
+        Me.zeCross.Zone.Location = Me.viewDrag
+        Me.Handle_GPS_GSM_Visibility()
+        Me.Handle_Routing_Visibility()
+        Me.Handle_Search_Results()
+        Me.Handle_Bookmarks()
+        Me.Handle_GPS_Info(Me.getGPSLocation())
+        Me.updateStatusText(Me.getLocation())
+    End Sub
+#End Region
+
 End Class

@@ -113,14 +113,14 @@ Partial Public Class MenuZone
     End Sub
 
     ''' <summary>
-    ''' Height of the strip with the menu label at the top of the menu, which is all that shows of
-    ''' the closed menu, at the bottom of the screen.
+    ''' Height of the strip with the menu label at the lower edge of the menu; the closed menu is
+    ''' pushed up so that only this strip shows, at the top of the screen.
     ''' </summary>
     Private headerHeight As Integer
 
     ''' <summary>
-    ''' Draws the open menu into menuBmp: the label strip, then the buttons in COLUMNS columns
-    ''' filling the rest, in zList order. Their zones are where they show on the open menu.
+    ''' Draws the open menu into menuBmp: the buttons in COLUMNS columns, in zList order, with the
+    ''' label strip under them. The button zones are where they show on the open menu.
     ''' </summary>
     Private Sub drawMenu()
         If menuGr Is Nothing Then Exit Sub
@@ -128,21 +128,23 @@ Partial Public Class MenuZone
         Dim s As Size = gText.getSize(menuGr)
         headerHeight = s.Height + 10
         menuGr.Clear(Color.WhiteSmoke)
-        menuGr.FillGradientRectangle(New Rectangle(0, 0, w, headerHeight), Color.WhiteSmoke, Color.LightGray, FillDirection.HorizontalUp)
-        gText.Location = New Point(CInt((w - s.Width) / 2), 5)
+        Dim strip As New Rectangle(0, menuBmp.Height - headerHeight, w, headerHeight)
+        menuGr.FillGradientRectangle(strip, Color.WhiteSmoke, Color.LightGray, FillDirection.HorizontalUp)
+        gText.Location = New Point(CInt((w - s.Width) / 2), strip.Y + 5)
         gText.Render(menuGr)
         Dim rows As Integer = CInt(Math.Ceiling(zList.Count / COLUMNS))
         Dim bw As Integer = CInt((w - 5 * (COLUMNS + 1)) / COLUMNS)
-        Dim bh As Integer = CInt((menuBmp.Height - headerHeight - 5 * (rows + 1)) / rows)
+        Dim bh As Integer = CInt((strip.Y - 5 * (rows + 1)) / rows)
         For i As Integer = 0 To zList.Count - 1
-            zList(i).Zone = New Rectangle(5 + (i Mod COLUMNS) * (bw + 5), headerHeight + 5 + (i \ COLUMNS) * (bh + 5), bw, bh)
+            zList(i).Zone = New Rectangle(5 + (i Mod COLUMNS) * (bw + 5), 5 + (i \ COLUMNS) * (bh + 5), bw, bh)
             zList(i).Render(menuGr, menuBmp)
         Next
     End Sub
 
     ''' <summary>
-    ''' Closed, the label strip shows at the bottom; open, the whole menu; while it slides, the menu
-    ''' animateY pixels down, never below its strip. The zone is the part that shows.
+    ''' Open, the whole menu shows; closed, it is pushed up until only its strip shows; while it
+    ''' slides, it is pushed up by animateY, never further than closed. The zone is the part that
+    ''' shows.
     ''' </summary>
     Public Overrides Sub Render(ByRef gr As Graphics, ByRef bmp As Bitmap)
         If menuBmp Is Nothing Then Exit Sub
@@ -150,14 +152,14 @@ Partial Public Class MenuZone
             drawMenu()
             lastHash = ZoneHash
         End If
-        Dim top As Integer = GraphicsSize.Height - headerHeight
+        Dim offset As Integer = GraphicsSize.Height - headerHeight
         If animationTimer.Enabled Then
-            top = Math.Min(animateY, top)
+            offset = Math.Min(animateY, offset)
         ElseIf Visible Then
-            top = 0
+            offset = 0
         End If
-        Zone = New Rectangle(0, top, GraphicsSize.Width, GraphicsSize.Height - top)
-        gr.DrawImage(menuBmp, Zone, New Rectangle(0, 0, Zone.Width, Zone.Height), GraphicsUnit.Pixel)
+        Zone = New Rectangle(0, 0, GraphicsSize.Width, GraphicsSize.Height - offset)
+        gr.DrawImage(menuBmp, Zone, New Rectangle(0, offset, Zone.Width, Zone.Height), GraphicsUnit.Pixel)
     End Sub
 
 #End Region

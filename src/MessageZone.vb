@@ -50,4 +50,23 @@ Public Class MessageZone 'more like a window
     End Sub
 #End Region
 
+#Region "Drawing"
+    ''' <summary>
+    ''' A window as tall as its title and text lines, centred, with the lines under the title.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        preRender(gr, bmp)
+        Zone.Height = titleSize.Height + gText.getSize(gr).Height + 20
+        centerWindow()
+        If lastHash <> ZoneHash Then
+            windowRender(gr, bmp)
+            gText.Location = New Point(Zone.X + 5, gTitle.Location.Y + titleSize.Height + 5)
+            gText.Render(memGr)
+            lastHash = ZoneHash
+        End If
+        paintMemoryBitmap(gr)
+        MyBase.Render(gr, bmp)
+    End Sub
+#End Region
+
 End Class

@@ -112,6 +112,7 @@ Public Class ScaleZone
         pb = New System.Drawing.Pen(Color.Black, 1)
         bb = New System.Drawing.SolidBrush(Color.Black)
         bw = New System.Drawing.SolidBrush(Color.White)
+        gText = New GraphicText(New Point(0, 0), Color.Black, 8, FontStyle.Bold)
     End Sub
 
     Public Overrides Sub Dispose()
@@ -120,6 +121,25 @@ Public Class ScaleZone
         bb.Dispose()
         bw.Dispose()
         gText.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' While Visible: the bar pixelWidth long at the bottom of the zone, split into parts segments
+    ''' alternately black and white, and above it the rounded distance with its unit.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        If Not Visible OrElse parts = 0 Then Return
+        gText.Clear()
+        gText.AddLine(_dist.ToString() & " " & _unit, Color.White)
+        Dim s As Size = gText.getSize(gr)
+        gText.Location = Zone.Location
+        gText.Render(gr)
+        Dim bar As New Rectangle(Zone.X, Zone.Y + s.Height, pixelWidth, Math.Max(4, Zone.Height - s.Height))
+        For i As Integer = 0 To parts - 1
+            Dim x As Integer = bar.X + CInt(i * bar.Width / parts)
+            gr.FillRectangle(If(i Mod 2 = 0, bb, bw), x, bar.Y, bar.X + CInt((i + 1) * bar.Width / parts) - x, bar.Height)
+        Next
+        gr.DrawRectangle(pb, bar)
     End Sub
 
 End Class

@@ -12,6 +12,7 @@ Public Class SearchElement
 
     Public Sub New(ByVal n As String)
         MyBase.New(n)
+        LoadImage("search.png")
     End Sub
 
     ''' <summary>

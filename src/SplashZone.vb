@@ -93,4 +93,34 @@ Public Class SplashZone
 	End Property
 	
 	
+	''' <summary>
+	''' The splash fills the bitmap it is drawn into: white, the title with the two logos side by
+	''' side under it, the version and the status lines at the bottom, and over it the storage
+	''' choice, which the first render adds.
+	''' </summary>
+	Public Overrides Sub Render(ByRef gr As Graphics, ByRef bmp As Bitmap)
+		If MyBase.GraphicsSize <> bmp.Size Then MyBase.GraphicsSize = bmp.Size
+		If init Then
+			init = False
+			AddZone(cards)
+		End If
+		Zone = New Rectangle(New Point(0, 0), bmp.Size)
+		gr.Clear(Color.White)
+		Dim ts As Size = gTitle.getSize(gr)
+		gTitle.Location = New Point((bmp.Width - ts.Width) \ 2, 10)
+		gTitle.Render(gr)
+		Dim oi, wi As Microsoft.Drawing.ImageInfo
+		osmlogo.GetImageInfo(oi)
+		wmlogo.GetImageInfo(wi)
+		Dim lx As Integer = (bmp.Width - oi.Width - wi.Width - 10) \ 2
+		gr.DrawImageAlphaChannel(osmlogo, lx, ts.Height + 20)
+		gr.DrawImageAlphaChannel(wmlogo, lx + oi.Width + 10, ts.Height + 20)
+		Dim vs As Size = gVersion.getSize(gr), ss As Size = gStatus.getSize(gr)
+		gVersion.Location = New Point((bmp.Width - vs.Width) \ 2, bmp.Height - vs.Height - ss.Height - 10)
+		gVersion.Render(gr)
+		gStatus.Location = New Point(5, bmp.Height - ss.Height - 5)
+		gStatus.Render(gr)
+		MyBase.Render(gr, bmp)
+	End Sub
+	
 End Class

@@ -8,6 +8,10 @@ Imports System.Drawing
 Public Class StartElement
     Inherits MapElementZone
 
+    Public Sub New()
+        LoadImage("start.png")
+    End Sub
+
     Public Overrides Property GraphicsSize() As System.Drawing.Size
         Get
             Return MyBase.GraphicsSize()

@@ -38,4 +38,15 @@ Public Class StatusZone
 		
 	End Sub
 	
+	''' <summary>
+	''' Draws the status lines, white with a black outline, from the zone's top left; the zone takes
+	''' their size.
+	''' </summary>
+	Public Overrides Sub Render(ByRef gr As Graphics, ByRef bmp As Bitmap)
+		processText()
+		Zone.Size = gText.getSize(gr)
+		gText.Location = Zone.Location
+		gText.Render(gr)
+	End Sub
+	
 End Class

@@ -218,7 +218,9 @@ Partial Public Class TileWorker
     Private Sub downloadTile(ByVal zoom As Integer, ByVal p As Point, ByVal tried As Integer)
         RaiseEvent Log("downloadTile: " & zoom.ToString() & ", " & p.X.ToString() & ":" & p.Y.ToString())
         RaiseEvent Log("downloadThreads: " & downloadThreads.ToString())
-        TileStack.Push(New QueuedTile(zoom, p, tried))
+        SyncLock TileStack
+            TileStack.Push(New QueuedTile(zoom, p, tried))
+        End SyncLock
         DequeueNextDownload()
     End Sub
 
@@ -227,6 +229,9 @@ Partial Public Class TileWorker
     ''' up to MAX_THREADS requests running while tiles remain on the stack.
     ''' </summary>
     Private Sub DequeueNextDownload()
+        ' Download threads and request callbacks come here at once; the stack, the counters and
+        ' the URL rotation are only touched by one of them at a time.
+        SyncLock TileStack
         If downloadThreads < MAX_THREADS AndAlso TileStack.Count > 0 Then
             Dim tile As QueuedTile = TileStack.Pop()
             downloadThreads = downloadThreads + 1
@@ -252,6 +257,7 @@ Partial Public Class TileWorker
             End Try
         End If
         queuedThreads = TileStack.Count
+        End SyncLock
         RaiseEvent StatsChanged()
     End Sub
 
@@ -310,7 +316,9 @@ Partial Public Class TileWorker
         End Try
         ' Reached after both success and failure, so every started request gives back its slot
         ' exactly once here.
-        downloadThreads = downloadThreads - 1
+        SyncLock TileStack
+            downloadThreads = downloadThreads - 1
+        End SyncLock
         DequeueNextDownload()
     End Sub
 

@@ -84,15 +84,15 @@ Public Class TileBitmap
 
 	Public Sub New(ByVal filename As String)
 		Me.Filename = filename
-		' The bitmap is read at once, and GDI+ keeps the file open until the image is
-		' disposed.
-		Image = New Bitmap(filename)
+		' The file is read at once and decoded from memory, so it is not kept open; the path
+		' may hold backslashes, which only the file API maps under Mono.
+		Image = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(filename)))
        End Sub
 
        Public Sub New(ByVal filename As String, ByVal dontLoad As Boolean)
            Me.Filename = filename
            ' With dontLoad True, Image stays Nothing.
-           If Not dontLoad Then Image = New Bitmap(filename)
+           If Not dontLoad Then Image = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(filename)))
        End Sub
 
        Public Overrides Function Equals(ByVal [obj] As Object) As Boolean

@@ -114,4 +114,33 @@ Public Class ZoomZone : Inherits ZoneGUI
         ' Nothing as Integer is 0, so a miss ends as zoom 1.
         Return Nothing
     End Function
+    ''' <summary>
+    ''' While Visible: MAX_ZOOM + 1 equal steps across the zone, laid out for getZoomPos, the first
+    ''' showing a minus and the last the plus; between them the light track. The drag button sits on
+    ''' the step of the current zoom, showing it, unless it is being dragged over the zone.
+    ''' </summary>
+    Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
+        If Not Visible Then Return
+        Dim steps As Integer = MAX_ZOOM + 1
+        zoomSteps.Clear()
+        For i As Integer = 0 To steps - 1
+            x = CInt(Zone.X + i * Zone.Width / steps)
+            zoomSteps.Add(New Rectangle(x, Zone.Y, CInt(Zone.X + (i + 1) * Zone.Width / steps) - x, Zone.Height))
+        Next
+        gr.FillRectangle(bw, Zone)
+        gr.FillRectangle(bg, zoomSteps(0))
+        gr.FillRectangle(bg, zoomSteps(steps - 1))
+        szp = gPlus.getSize(gr)
+        gPlus.Location = New Point(CInt(zoomSteps(steps - 1).X + (zoomSteps(steps - 1).Width - szp.Width) / 2), CInt(Zone.Y + (Zone.Height - szp.Height) / 2))
+        gPlus.Render(gr)
+        sh = Math.Max(2, szp.Height \ 8)
+        gr.FillRectangle(Brushes.White, zoomSteps(0).X + zoomSteps(0).Width \ 4, Zone.Y + (Zone.Height - sh) \ 2, zoomSteps(0).Width \ 2, sh)
+        zDrag.Boundary = Zone
+        If Not zDrag.isDragged Then
+            zDrag.Zone = zoomSteps(Math.Max(0, Math.Min(steps - 1, Zoom - 1)))
+            zDrag.text = Zoom.ToString()
+        End If
+        MyBase.Render(gr, bmp)
+    End Sub
+
 End Class

@@ -1,0 +1,44 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' One storage card and application data folder for the whole run: FileAccess keeps the settings
+''' file of the first folder it is asked for, and the zones take their texts from ZoneGUI.Trans.
+''' </summary>
+Module TestSetup
+    Public ReadOnly Card As String = Path.Combine(Path.GetTempPath(), "zenvoro-tests-" & Process.GetCurrentProcess().Id.ToString()) & "/"
+
+    Sub New()
+        Helper.ApplicationData = Path.Combine(Card, "appdata")
+        Directory.CreateDirectory(Helper.ApplicationData)
+        ZoneGUI.Trans = DefaultLanguages.createTranslation()
+    End Sub
+
+    ''' <summary>
+    ''' The settings after a first start on Card without downloads, with maps.xml as MapsFile
+    ''' writes it and the view at the given place.
+    ''' </summary>
+    Public Function Settings(ByVal position As Coordinates, ByVal zoom As Integer) As FileAccess
+        File.WriteAllText(Path.Combine(Helper.ApplicationData, "maps.xml"), MapsFile.createMapsFile().Xml)
+        Dim cfg As FileAccess = FileAccess.getInstance()
+        cfg.Save("storage", Card)
+        cfg.Save("downloads", False)
+        cfg.Save("map", "mapnik")
+        cfg.Save("position", position)
+        cfg.Save("zoom", zoom)
+        Return cfg
+    End Function
+
+    ''' <summary>
+    ''' Calls a private method of the program's object, as its events would.
+    ''' </summary>
+    Public Function CallPrivate(ByVal obj As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
+    End Function
+
+    Public Function GetPrivate(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
+    End Function
+End Module
