@@ -1860,6 +1860,23 @@ Partial Public Class MapZone
     End Function
 
     ''' <summary>
+    ''' While a map drag is held, the map follows the finger: dx and dy are the step since the last
+    ''' point, which the drag timer carries on after the release. A finger that moves is no long press.
+    ''' Moves that are no map drag go to the child zones.
+    ''' </summary>
+    Public Overrides Function MouseMove(ByVal button As Byte, ByVal fingers() As MouseState) As Boolean
+        If Not Me.mapMoving OrElse Me.dragTimer.Enabled OrElse Me.dblClicked Then Return MyBase.MouseMove(button, fingers)
+        Me.dx = fingers(button).Position.X - Me.viewDrag.X
+        Me.dy = fingers(button).Position.Y - Me.viewDrag.Y
+        If Me.dx <> 0 OrElse Me.dy <> 0 Then
+            Me.contextTimer.Enabled = False
+            Me.viewDrag = fingers(button).Position
+            Me.moveMap(Me.dx, Me.dy)
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' A release after a long press that opened the menu leaves the menu open. With a menu open, a
     ''' tap inside it is forwarded, and the menu is then closed either way. Otherwise, a map drag
     ''' with nonzero dx or dy hands over to the drag timer, and a drag without movement settles the
@@ -1899,7 +1916,9 @@ Partial Public Class MapZone
                     Else
                         MyBase.MouseUp(button, fingers)
                     End If
-
+                Else
+                    Me.dblClicked = False
+                    Me.mapMoving = False
                 End If
             End If
         End If

@@ -67,6 +67,11 @@ Partial Public Class frmMain
   ''' </summary>
   Private Fingers(3) As MouseState
   ''' <summary>
+  ''' Where the last mouse event was. Mono raises a move after each button change even when the
+  ''' pointer stands still, which would put the held slot on the released one's point.
+  ''' </summary>
+  Private lastMouse As Point
+  ''' <summary>
   ''' True only while this form has disabled power management, so Enable is called at most once per
   ''' Disable.
   ''' </summary>
@@ -151,6 +156,9 @@ Partial Public Class frmMain
     End If
     If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then
       Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+      ' Mono keeps the fixed size of the dialog border for the window manager; a maximum size of
+      ' the whole screen lets the window be maximized again.
+      Me.MaximumSize = Screen.PrimaryScreen.Bounds.Size
       change = True
     End If
     If Me.MinimizeBox Then
@@ -486,6 +494,7 @@ Partial Public Class frmMain
   ''' acts as a normal press, so a right press alone does nothing beyond PinchEventStopped.
   ''' </summary>
   Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    lastMouse = e.Location
     RestoreAfterMinimize()
     ButtonID = ButtonToID(e.Button)
     Fingers(ButtonID).Position.X = e.X
@@ -503,6 +512,8 @@ Partial Public Class frmMain
   ''' Move also marks its slot down, so a move with no button counts as slot 0 held.
   ''' </summary>
   Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    If e.Location = lastMouse Then Return
+    lastMouse = e.Location
     ButtonID = ButtonToID(e.Button)
     Fingers(ButtonID).Position.X = e.X
     Fingers(ButtonID).Position.Y = e.Y
@@ -519,6 +530,7 @@ Partial Public Class frmMain
   ''' Clears only this slot; lifting slot 0 while slot 1 is still down keeps reporting PinchEvent.
   ''' </summary>
   Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    lastMouse = e.Location
     ButtonID = ButtonToID(e.Button)
     Fingers(ButtonID).Position.X = e.X
     Fingers(ButtonID).Position.Y = e.Y
