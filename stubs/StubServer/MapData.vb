@@ -240,8 +240,8 @@ Public Module MapData
     ''' <summary>
     ''' The route between two points, as the KML that YOURS sends. Both points snap to the nearest
     ''' node the vehicle may use; fast picks the quickest instead of the shortest path. With no route
-    ''' (a point more than 5 km from any usable road, or no connection) distance is 0 and the
-    ''' coordinates are empty.
+    ''' (a point more than 5 km from any usable road, or no connection) distance is 0, the
+    ''' coordinates are empty and the note says "no route".
     ''' </summary>
     Public Function RouteKml(flat As Double, flon As Double, tlat As Double, tlon As Double, vehicle As String, fast As Boolean, ByRef note As String) As String
         ' Edges: from node -> list of (to node, road).

@@ -194,7 +194,8 @@ Public Module Server
             Dim note As String = ""
             Dim kml = MapData.RouteKml(req.QueryDouble("flat"), req.QueryDouble("flon"), req.QueryDouble("tlat"), req.QueryDouble("tlon"),
                                        If(req.Query("v"), "motorcar"), req.Query("fast") <> "0", note)
-            Return Reply.Text(kml, "application/vnd.google-earth.kml+xml; charset=UTF-8", note:=note)
+            ' A route that cannot be found is answered as a failed request, as an overloaded server would.
+            Return Reply.Text(kml, "application/vnd.google-earth.kml+xml; charset=UTF-8", If(note = "no route", 500, 200), note)
         ElseIf p = "/glm/mmap" AndAlso req.Method = "POST" Then
             Dim note As String = ""
             Dim body = MapData.CellReply(req.Body, note)

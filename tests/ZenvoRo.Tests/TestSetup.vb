@@ -33,6 +33,26 @@ Module TestSetup
 
     ''' <summary>
     ''' Calls a private method of the program's object, as its events would.
+    Private stub As Process
+
+    ''' <summary>
+    ''' Starts the stub server of stubs/StubServer once, with its state in Card, and sends every
+    ''' request of the program there, as http_proxy does for the program.
+    ''' </summary>
+    Public Sub UseStubServer()
+        If stub IsNot Nothing Then Return
+        Dim root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(TestSetup).Assembly.CodeBase).LocalPath), "../../../../.."))
+        Dim info As New ProcessStartInfo("mono", Path.Combine(root, "stubs/StubServer/bin/Debug/net48/StubServer.exe") & " 3197")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.EnvironmentVariables("STUB_STATE") = Path.Combine(Card, "stubstate")
+        stub = Process.Start(info)
+        stub.StandardOutput.ReadLine()
+        stub.StandardOutput.ReadLine()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() stub.Kill()
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 3197)
+    End Sub
+
     ''' </summary>
     Public Function CallPrivate(ByVal obj As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
