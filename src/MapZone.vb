@@ -2645,6 +2645,8 @@ Partial Public Class MapZone
         Me.zScale.Miles = Me.cfgMiles
         Me.zScale.Distance = Helper.getDistance(Me.viewCoordsTop, New Coordinates(Me.viewCoordsBottom.Longitude, Me.viewCoordsTop.Latitude)) * 1000 / w * Me.zScale.Zone.Width / Me.mPinchTmpFactor
         Me.zFollowMe.Zone = New Rectangle(w - 45, Me.zTimer.Zone.Y - 45, 40, 40)
+        ' The follow-me button keeps a copy of the whole picture under it, so it takes it anew each frame.
+        Me.zFollowMe.lastHash = ""
         Me.zStatus.Zone.Location = New Point(5, If(Me.zMenu.Visible, 0, Me.zMenu.Zone.Bottom) + 5)
         Me.zeCross.Zone.Location = Me.viewDrag
         Me.Handle_GPS_GSM_Visibility()

@@ -152,6 +152,7 @@ Public Class GsmWorker
         If lastTower.TimingAdvance > 0 Then
             distance = lastTower.TimingAdvance * 550 + 550
         End If
-        RaiseEvent gotLocation(c, distance)
+        ' An empty position is the lookup's answer for a cell it does not know.
+        If c.Equals(New Coordinates) Then RaiseEvent gsmError() Else RaiseEvent gotLocation(c, distance)
     End Sub
 End Class

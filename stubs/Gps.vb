@@ -142,7 +142,7 @@ Namespace Utilities
         Public Overrides Function ToString() As String
             Dim s As Double = Math.Round(Math.Abs(value) * 3600, 1)
             Dim d As Integer = CInt(Math.Floor(s / 3600)), m As Integer = CInt(Math.Floor((s - d * 3600) / 60))
-            Return If(value < 0, "-", "") & d & "°" & m & "'" & (s - d * 3600 - m * 60).ToString(CultureInfo.InvariantCulture) & """"
+            Return If(value < 0, "-", "") & d & "°" & m & "'" & Math.Round(s - d * 3600 - m * 60, 1).ToString(CultureInfo.InvariantCulture) & """"
         End Function
     End Class
 

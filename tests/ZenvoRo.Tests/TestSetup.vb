@@ -28,6 +28,8 @@ Module TestSetup
         cfg.Save("map", "mapnik")
         cfg.Save("position", position)
         cfg.Save("zoom", zoom)
+        cfg.Save("gps", False)
+        cfg.Save("gsm", False)
         Return cfg
     End Function
 
