@@ -1,8 +1,8 @@
 ''' <summary>
 ''' A window for editing a bookmark's title and description (its subtitle), with save and cancel
 ''' buttons, laid out like ConfigureMapZone. Save raises BookmarkSave with the bookmark's index in
-''' the list and the entered texts; an emptied title keeps the bookmark's old one, since the list
-''' and the map show a bookmark by its title.
+''' the list and the entered texts; an emptied title is filled from the address when the list
+''' shows the bookmarks again.
 ''' </summary>
 Public Class BookmarkEditZone
     Inherits WindowZone
@@ -11,7 +11,6 @@ Public Class BookmarkEditZone
     Private textSubtitle As AutoTextZone
     Private WithEvents zCancel As ButtonZone, zSave As ButtonZone
     Private id As Integer
-    Private oldTitle As String
 
     Public Event BookmarkEditCanceled()
     Public Event BookmarkSave(ByVal id As Integer, ByVal title As String, ByVal subtitle As String)
@@ -19,13 +18,12 @@ Public Class BookmarkEditZone
     Public Sub New(ByVal n As String, ByVal bookmarks As List(Of GeocodedAddress), ByVal id As Integer)
         MyBase.New(n, ZoneGUI.Trans.bookmarkedit.bookmarkedit)
         Me.id = id
-        oldTitle = bookmarks(id).Title
         zCancel = New ButtonZone("bebtncancel", ZoneGUI.Trans.general.labels.cancel)
         zSave = New ButtonZone("bebtnsave", ZoneGUI.Trans.general.labels.save)
 
         textTitle = New AutoTextZone("betitle", "")
         textTitle.Label = ZoneGUI.Trans.bookmarkedit.title
-        textTitle.defaultText = oldTitle
+        textTitle.defaultText = bookmarks(id).Title
         MyBase.AddZone(textTitle)
 
         textSubtitle = New AutoTextZone("besubtitle", "")
@@ -99,7 +97,7 @@ Public Class BookmarkEditZone
     End Sub
 
     Private Sub zSave_Clicked(ByVal sender As ButtonZone) Handles zSave.Clicked
-        RaiseEvent BookmarkSave(id, If(textTitle.getText = "", oldTitle, textTitle.getText), textSubtitle.getText)
+        RaiseEvent BookmarkSave(id, textTitle.getText, textSubtitle.getText)
     End Sub
 
 End Class

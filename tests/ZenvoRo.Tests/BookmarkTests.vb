@@ -1,0 +1,49 @@
+Imports System.IO
+
+Public Class BookmarkTests
+
+    Private Function NewMap(ByVal form As frmMain) As MapZone
+        Dim map As New MapZone("map")
+        map.MainForm = form
+        map.GraphicsSize = New Size(480, 640)
+        map.processConfig()
+        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
+            map.Render(gr, screen)
+        End Using
+        Return map
+    End Function
+
+    ''' <summary>
+    ''' A long-pressed point becomes a bookmark named by its coordinates (no downloads), an edit
+    ''' keeps its texts through bookmarks.xml to the next start, and removing the last one removes
+    ''' the file.
+    ''' </summary>
+    <Fact>
+    Public Sub BookmarkIsAddedEditedKeptAndRemoved()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim file As String = Path.Combine(Helper.ApplicationData, "bookmarks.xml")
+        Dim form As New frmMain
+        Dim map As MapZone = NewMap(form)
+        Dim fingers(3) As MouseState
+        fingers(0).Position = New Point(240, 320)
+        map.MouseDown(0, fingers)
+        map.MouseUp(0, fingers)
+        TestSetup.CallPrivate(map, "addBookmark")
+        TestSetup.CallPrivate(map, "ShowBookmarks")
+        TestSetup.CallPrivate(map, "zBookmarks_EditBookmark", 0)
+        TestSetup.CallPrivate(map, "zBookmarkEdit_BookmarkSave", 0, "Meeting point", "at the old church")
+        map.Dispose()
+
+        map = NewMap(form)
+        Dim bookmarks As List(Of GeocodedAddress) = TestSetup.GetPrivate(map, "Bookmarks")
+        Assert.Equal("Meeting point", bookmarks.Single().Title)
+        Assert.Equal("at the old church", bookmarks.Single().Subtitle)
+        Assert.Equal(8.7007, bookmarks.Single().Coords.Longitude, 4)
+        TestSetup.CallPrivate(map, "ShowBookmarks")
+        TestSetup.CallPrivate(map, "zBookmarks_RemoveBookmark", CInt(bookmarks.Single().PrivateId))
+        Assert.False(IO.File.Exists(file))
+        map.Dispose()
+        form.Dispose()
+    End Sub
+
+End Class
