@@ -1,0 +1,118 @@
+Imports System.IO
+Imports System.Net
+Imports System.Windows.Forms
+
+''' <summary>
+''' The windows the map's menu opens (maps, settings, languages), used as a user taps them: the
+''' tests raise the events the buttons, lists and context menus raise.
+''' </summary>
+Public Class MenuWindowTests
+
+    Private Function NewMap(Optional ByVal form As frmMain = Nothing) As MapZone
+        Dim map As New MapZone("map")
+        map.MainForm = form
+        map.GraphicsSize = New Size(480, 640)
+        map.processConfig()
+        Return map
+    End Function
+
+    Private Sub Menu(ByVal map As MapZone, ByVal button As String)
+        TestSetup.CallPrivate(map, "zMenu_ButtonClicked", New ButtonZone(button, ""))
+    End Sub
+
+    ''' <summary>A tap on a button of the window: its Clicked handler runs.</summary>
+    Private Sub Click(ByVal window As Object, ByVal handler As String)
+        TestSetup.CallPrivate(window, handler, New Object() {Nothing})
+    End Sub
+
+    <Fact>
+    Public Sub ChosenAddedAndRemovedMapsSwitchTheTilesAndRewriteMapsXml()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim form As New frmMain
+        Dim map As MapZone = NewMap(form)
+        Dim maps As Maps.maps = TestSetup.GetPrivate(map, "cMaps")
+        Menu(map, "mmaps")
+        Click(TestSetup.GetPrivate(map, "_zMaps"), "zAdd_Clicked")
+        Dim editor As ConfigureMapZone = TestSetup.GetPrivate(map, "_zConfigureMap")
+        For Each field In New String() {"textName|Town", "textUrl|http://tiles.town.example/{z}/{x}/{y}.png", "textDir|" & TestSetup.Card & "town"}
+            CType(TestSetup.GetPrivate(TestSetup.GetPrivate(editor, field.Split("|"c)(0)), "text"), TextBox).Text = field.Split("|"c)(1)
+        Next
+        Click(editor, "zSave_Clicked")
+        Assert.Contains("http://tiles.town.example/", File.ReadAllText(Path.Combine(Helper.ApplicationData, "maps.xml")))
+
+        ' The editor went back to the list; the new map is used and its tiles come from its folder.
+        TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscuse", maps.map(5))
+        Dim tiles As List(Of Tile) = TestSetup.GetPrivate(map, "TilesList")
+        Assert.StartsWith(TestSetup.Card & "town\", tiles(0).Filename)
+
+        Directory.CreateDirectory(TestSetup.Card & "town/15")
+        Using boxes As New MessageBoxAnswers(DialogResult.Yes)
+            Menu(map, "mmaps")
+            TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", maps.map(5))
+            TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", maps.map(0))
+            Assert.Equal(3, boxes.Captions.Count)
+        End Using
+        ' The first map stays; the removed one took its folder and the tiles are the first map's again.
+        Assert.Equal(5, maps.map.Count)
+        Assert.DoesNotContain("tiles.town.example", File.ReadAllText(Path.Combine(Helper.ApplicationData, "maps.xml")))
+        Assert.False(Directory.Exists(TestSetup.Card & "town"))
+        Assert.StartsWith(maps.map(0).dir, tiles(0).Filename)
+        map.Dispose()
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClosedSettingsApplyAndComeBackAtTheNextStart()
+        Dim cfg As FileAccess = TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim map As MapZone = NewMap()
+        Menu(map, "msettings")
+        Dim settings As SettingsZone = TestSetup.GetPrivate(map, "_zSettings")
+        TestSetup.CallPrivate(settings, "zList_BoxChanged", "miles", True)
+        Click(settings, "zClose_Clicked")
+        Assert.Null(TestSetup.GetPrivate(map, "_zSettings"))
+        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
+            map.Render(gr, screen)
+        End Using
+        Assert.True(CType(TestSetup.GetPrivate(map, "zScale"), ScaleZone).Miles)
+        ' Leaving the program writes the settings file the next start reads.
+        map.updateConfig()
+        cfg.saveConfig()
+        Assert.Contains("<miles>1</miles>", File.ReadAllText(Path.Combine(Helper.ApplicationData, "ommconfig.xml")))
+        cfg.Save("miles", False)
+        map.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ServerLanguageBecomesTheDefaultAndIsSpokenAfterARestart()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim folder As String = Path.Combine(Helper.ApplicationData, "languages")
+        Dim stub As Process = TestSetup.StartStubServer()
+        Try
+            ' The device registers as the register window does; the service then lists its languages.
+            Assert.Equal("OK", New OMMFriends.Main().Register("tester@town.example", Helper.GetDeviceID(), 480, 640, False, "1.5.0.0"))
+            Using f As New frmMain, boxes As New MessageBoxAnswers(DialogResult.OK)
+                TestSetup.CallPrivate(f, "frmMain_Load", f, EventArgs.Empty)
+                Dim map As MapZone = NewMap()
+                Menu(map, "msettings")
+                Click(TestSetup.GetPrivate(map, "_zSettings"), "zLanguages_Clicked")
+                Dim langs As LanguagesZone = TestSetup.GetPrivate(map, "_zLanguages")
+                Click(langs, "zUpdate_Clicked")
+                Dim server As List(Of OMMFriends.TransList) = TestSetup.GetPrivate(langs, "servertl")
+                TestSetup.CallPrivate(langs, "menuClicked", "langssel", server.Find(Function(t) t.title.StartsWith("Français")).filename)
+                ' The restart message is already in the new language.
+                Assert.Equal(New String() {"langues"}, boxes.Captions.ToArray())
+                map.Dispose()
+            End Using
+            Using f As New frmMain
+                TestSetup.CallPrivate(f, "frmMain_Load", f, EventArgs.Empty)
+                Assert.Equal("réglages", ZoneGUI.Trans.menu.settings)
+            End Using
+        Finally
+            stub.Kill()
+            WebRequest.DefaultWebProxy = Nothing
+            Directory.Delete(folder, True)
+            ZoneGUI.Trans = DefaultLanguages.createTranslation()
+        End Try
+    End Sub
+
+End Class
