@@ -34,12 +34,15 @@ Public Module Soap
         End Using
     End Function
 
-    ''' <summary>The user number of a registered device id (1, 2, ... in order of first registration), 0 when unregistered.</summary>
+    ''' <summary>
+    ''' The user number of a device whose donation is on record (1, 2, ... in the order of paid.txt,
+    ''' one device id a line), 0 when none is. Nothing here writes paid.txt: registering never pays,
+    ''' so only the tests mark a device as paid.
+    ''' </summary>
     Private Function UserNumber(phone As String) As Integer
-        Dim f = StateFile("registrations.txt")
+        Dim f = StateFile("paid.txt")
         If Not File.Exists(f) Then Return 0
-        Dim phones = File.ReadAllLines(f).Select(Function(l) l.Split(ControlChars.Tab)(1)).Distinct().ToList()
-        Return phones.IndexOf(phone) + 1
+        Return File.ReadAllLines(f).Select(Function(l) l.Trim()).Distinct().ToList().IndexOf(phone) + 1
     End Function
 
     Public Function Handle(req As Request) As Reply
@@ -56,14 +59,10 @@ Public Module Soap
         SyncLock StateLock
             Select Case op.LocalName
                 Case "Register"
-                    Dim email = If(arg("email"), "")
-                    Dim at = email.IndexOf("@"c)
-                    If at > 0 AndAlso email.IndexOf("."c, at) > at + 1 AndAlso Not email.EndsWith(".") AndAlso If(arg("phone"), "") <> "" Then
-                        AppendLine("registrations.txt", arg("phone"), email, arg("width"), arg("height"), arg("gps"), arg("version"))
-                        res.Text = "OK"
-                    Else
-                        res.Text = "ERROR"
-                    End If
+                    ' No donation is on record for any address here, so registering is refused; the
+                    ' request is kept.
+                    AppendLine("registrations.txt", arg("phone"), arg("email"), arg("width"), arg("height"), arg("gps"), arg("version"))
+                    res.Text = "ERROR"
                 Case "SendFeedback"
                     If String.IsNullOrWhiteSpace(arg("text")) Then
                         res.Text = "ERROR"

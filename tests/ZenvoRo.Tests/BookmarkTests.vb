@@ -46,4 +46,34 @@ Public Class BookmarkTests
         form.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Sync is for registered copies: unregistered, the list stays as it is; once the test marks the
+    ''' device as paid at the stub, a sync gives the bookmark its server id and a removal deletes it there.
+    ''' </summary>
+    <Fact>
+    Public Sub SyncNeedsARegisteredCopyAndThenKeepsTheBookmarksAtTheServer()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15).Save("downloads", True)
+        TestSetup.UseStubServer()
+        Dim form As New frmMain
+        Dim map As MapZone = NewMap(form)
+        TestSetup.CallPrivate(map, "addBookmark")
+        Dim bookmarks As List(Of GeocodedAddress) = TestSetup.GetPrivate(map, "Bookmarks")
+        Dim paid As String = Path.Combine(TestSetup.Card, "stubstate", "paid.txt")
+        Using boxes As New MessageBoxAnswers(Windows.Forms.DialogResult.OK)
+            TestSetup.CallPrivate(map, "ShowBookmarks")
+            TestSetup.CallPrivate(map, "zBookmarks_SyncBookmarks")
+            Assert.True(bookmarks.Single().Id < 0)
+            IO.File.WriteAllText(paid, Helper.GetDeviceID() & vbLf)
+            TestSetup.CallPrivate(map, "zBookmarks_SyncBookmarks")
+            bookmarks = TestSetup.GetPrivate(map, "Bookmarks")
+            Assert.True(bookmarks.Single().Id > 0)
+            TestSetup.CallPrivate(map, "zBookmarks_RemoveBookmark", CInt(bookmarks.Single().PrivateId))
+            TestSetup.CallPrivate(map, "zBookmarks_SyncBookmarks")
+            Assert.Empty(CType(TestSetup.GetPrivate(map, "Bookmarks"), List(Of GeocodedAddress)))
+        End Using
+        IO.File.Delete(paid)
+        map.Dispose()
+        form.Dispose()
+    End Sub
+
 End Class

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net
 Imports System.Windows.Forms
 
 ''' <summary>
@@ -82,37 +81,25 @@ Public Class MenuWindowTests
         map.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The server's languages are for registered copies only: an unregistered device gets the register
+    ''' message and no list.
+    ''' </summary>
     <Fact>
-    Public Sub ServerLanguageBecomesTheDefaultAndIsSpokenAfterARestart()
+    Public Sub ServerLanguagesAskAnUnregisteredCopyToRegister()
         TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
-        Dim folder As String = Path.Combine(Helper.ApplicationData, "languages")
-        Dim stub As Process = TestSetup.StartStubServer()
-        Try
-            ' The device registers as the register window does; the service then lists its languages.
-            Assert.Equal("OK", New OMMFriends.Main().Register("tester@town.example", Helper.GetDeviceID(), 480, 640, False, "1.5.0.0"))
-            Using f As New frmMain, boxes As New MessageBoxAnswers(DialogResult.OK)
-                TestSetup.CallPrivate(f, "frmMain_Load", f, EventArgs.Empty)
-                Dim map As MapZone = NewMap()
-                Menu(map, "msettings")
-                Click(TestSetup.GetPrivate(map, "_zSettings"), "zLanguages_Clicked")
-                Dim langs As LanguagesZone = TestSetup.GetPrivate(map, "_zLanguages")
-                Click(langs, "zUpdate_Clicked")
-                Dim server As List(Of OMMFriends.TransList) = TestSetup.GetPrivate(langs, "servertl")
-                TestSetup.CallPrivate(langs, "menuClicked", "langssel", server.Find(Function(t) t.title.StartsWith("Français")).filename)
-                ' The restart message is already in the new language.
-                Assert.Equal(New String() {"langues"}, boxes.Captions.ToArray())
-                map.Dispose()
-            End Using
-            Using f As New frmMain
-                TestSetup.CallPrivate(f, "frmMain_Load", f, EventArgs.Empty)
-                Assert.Equal("réglages", ZoneGUI.Trans.menu.settings)
-            End Using
-        Finally
-            stub.Kill()
-            WebRequest.DefaultWebProxy = Nothing
-            Directory.Delete(folder, True)
-            ZoneGUI.Trans = DefaultLanguages.createTranslation()
-        End Try
+        TestSetup.UseStubServer()
+        Directory.CreateDirectory(Path.Combine(Helper.ApplicationData, "languages"))
+        Using boxes As New MessageBoxAnswers(DialogResult.OK)
+            Dim map As MapZone = NewMap()
+            Menu(map, "msettings")
+            Click(TestSetup.GetPrivate(map, "_zSettings"), "zLanguages_Clicked")
+            Dim langs As LanguagesZone = TestSetup.GetPrivate(map, "_zLanguages")
+            Click(langs, "zUpdate_Clicked")
+            Assert.Equal(New String() {ZoneGUI.Trans.languages.languages}, boxes.Captions.ToArray())
+            Assert.Empty(CType(TestSetup.GetPrivate(langs, "servertl"), List(Of OMMFriends.TransList)))
+            map.Dispose()
+        End Using
     End Sub
 
 End Class

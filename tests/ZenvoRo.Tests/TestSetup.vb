@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -60,31 +59,6 @@ Module TestSetup
     ''' </summary>
     Public Function CallPrivate(ByVal obj As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
-    End Function
-
-    ''' <summary>
-    ''' Starts the stub server of stubs/StubServer with its state in a new folder and sends the
-    ''' program's requests to it, as http_proxy does for the started program.
-    ''' </summary>
-    Public Function StartStubServer() As Process
-        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(root, "stubs"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c))
-        Loop
-        Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
-        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(root, "stubs/StubServer/bin/Debug/net48/StubServer.exe") & """ " & port.ToString())
-        info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        info.EnvironmentVariables("STUB_STATE") = Path.Combine(Card, "stub-state")
-        Dim stub As Process = Process.Start(info)
-        ' The server's second line says that it listens.
-        stub.StandardOutput.ReadLine()
-        stub.StandardOutput.ReadLine()
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
-        Return stub
     End Function
 
     Public Function GetPrivate(ByVal obj As Object, ByVal name As String) As Object
