@@ -129,7 +129,11 @@ Public Class AboutZone
         processText()
         Dim p As New System.Diagnostics.Process
         p.StartInfo.FileName = file
-        p.Start()
+        Try
+            p.Start()
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Only Windows Mobile installs a .cab; where nothing opens it, the program still closes.
+        End Try
         RaiseEvent CloseForUpdate()
     End Sub
     Private Function isFirstGreaterVersion(ByVal va As String, ByVal vb As String) As Boolean

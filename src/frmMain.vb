@@ -288,6 +288,9 @@ Partial Public Class frmMain
       End If
     End If
 
+    ' The chosen card is where the program keeps its files from now on (the update's omm.cab).
+    Helper.Storage = sender.card
+
     ' Uses the asynchronous refresh here because setup is done; the splash zone is then removed
     ' from zGUI and hidden.
     sender.gStatus.Add(ZoneGUI.Trans.mainform.messages.loading)

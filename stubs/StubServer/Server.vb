@@ -41,6 +41,8 @@ Public Class Reply
     Public ContentType As String = "text/plain; charset=utf-8"
     Public Body As Byte() = New Byte() {}
     Public Note As String = ""
+    ''' <summary>Bytes written every 50 ms, like a phone's slow link; 0 writes the body at once.</summary>
+    Public Pace As Integer = 0
 
     Public Sub New(status As Integer, contentType As String, body As Byte(), Optional note As String = "")
         Me.Status = status : Me.ContentType = contentType : Me.Body = body : Me.Note = note
@@ -101,7 +103,13 @@ Public Module Server
                 head.Append("Connection: close" & vbCrLf & vbCrLf)
                 Dim headBytes = Encoding.ASCII.GetBytes(head.ToString())
                 stream.Write(headBytes, 0, headBytes.Length)
-                If req Is Nothing OrElse req.Method <> "HEAD" Then stream.Write(reply.Body, 0, reply.Body.Length)
+                If req Is Nothing OrElse req.Method <> "HEAD" Then
+                    Dim piece As Integer = If(reply.Pace > 0, reply.Pace, Math.Max(reply.Body.Length, 1))
+                    For sent As Integer = 0 To reply.Body.Length - 1 Step piece
+                        If sent > 0 Then Thread.Sleep(50)
+                        stream.Write(reply.Body, sent, Math.Min(piece, reply.Body.Length - sent))
+                    Next
+                End If
                 stream.Flush()
             Catch ex As IOException
                 reply.Note &= " (client gone)"

@@ -15,6 +15,7 @@ Public Class StartTests
             TestSetup.CallPrivate(f, "zSplash_Timeout", splash)
             Dim map As MapZone = TestSetup.GetPrivate(f, "zMap")
             Assert.NotNull(map)
+            Assert.Equal(TestSetup.Card, Helper.Storage)
             Assert.Equal(15, TestSetup.GetPrivate(map, "myZoom"))
             Assert.Equal(Path.Combine(TestSetup.Card, "osmcache\"), CType(TestSetup.GetPrivate(map, "cMaps"), Maps.maps).map(0).dir)
         End Using
