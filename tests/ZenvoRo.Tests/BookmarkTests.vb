@@ -52,7 +52,8 @@ Public Class BookmarkTests
     ''' </summary>
     <Fact>
     Public Sub SyncNeedsARegisteredCopyAndThenKeepsTheBookmarksAtTheServer()
-        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15).Save("downloads", True)
+        ' Its tiles are downloaded at another zoom than the other tests take from the cache.
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 12).Save("downloads", True)
         TestSetup.UseStubServer()
         Dim form As New frmMain
         Dim map As MapZone = NewMap(form)
