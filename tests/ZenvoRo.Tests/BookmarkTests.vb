@@ -52,8 +52,7 @@ Public Class BookmarkTests
     ''' </summary>
     <Fact>
     Public Sub SyncNeedsARegisteredCopyAndThenKeepsTheBookmarksAtTheServer()
-        ' Its tiles are downloaded at another zoom than the other tests take from the cache.
-        TestSetup.Settings(New Coordinates(8.7007, 49.4), 12).Save("downloads", True)
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15).Save("downloads", True)
         TestSetup.UseStubServer()
         Dim form As New frmMain
         Dim map As MapZone = NewMap(form)

@@ -4,11 +4,13 @@ Public Class MapDrawTests
 
     <Fact>
     Public Sub MapShowsTheCachedTileAtItsPlace()
-        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        ' A card of its own, so that no tile of another test stands in for a missing one.
+        Dim card As String = Path.Combine(TestSetup.Card, "drawcard") & "/"
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15).Save("storage", card)
         Dim map As New MapZone("map")
         map.GraphicsSize = New Size(480, 640)
         Dim workerTile As Point = New TileWorker(map).WorldPosToTile(New Coordinates(8.7007, 49.4), 15)
-        Dim dir As String = Path.Combine(TestSetup.Card, "osmcache", "15", workerTile.X.ToString())
+        Dim dir As String = Path.Combine(card, "osmcache", "15", workerTile.X.ToString())
         Directory.CreateDirectory(dir)
         Using tile As New Bitmap(256, 256), gr As Graphics = Graphics.FromImage(tile)
             gr.Clear(Color.Magenta)
