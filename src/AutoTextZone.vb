@@ -101,6 +101,8 @@ Public Class AutoTextZone
         MyBase.Dispose()
 
         MainForm.Controls.Remove(text)
+        ' Mono leaves the keys with the removed box; the form takes them back, as on the device.
+        MainForm.Focus()
         HideInput()
 
         text.Dispose()
