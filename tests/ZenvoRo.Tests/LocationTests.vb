@@ -27,6 +27,18 @@ Public Class LocationTests
         map.processConfig()
         Assert.True(WaitFor(Function() CType(TestSetup.GetPrivate(map, "Coords"), Coordinates).Longitude = 8.701, 5))
         Assert.Equal(49.4, CType(TestSetup.GetPrivate(map, "Coords"), Coordinates).Latitude)
+        ' A touch leaves follow mode; the map, here the touch's green cross, still moves under the
+        ' follow-me button that the touch shows.
+        Dim fingers(3) As MouseState
+        fingers(0).Position = New Point(300, 200)
+        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
+            map.MouseDown(0, fingers)
+            map.Render(gr, screen)
+            fingers(0).Position = New Point(200, 200)
+            map.MouseMove(0, fingers)
+            map.Render(gr, screen)
+            Assert.Equal(Color.Green.ToArgb(), screen.GetPixel(200, 200).ToArgb())
+        End Using
         map.Dispose()
     End Sub
 
