@@ -75,13 +75,9 @@ Public Class ButtonZone
         Dim s As Size = gTitle.getSize(gr)
         Zone.Width = Math.Max(Zone.Width, s.Width + 10)
         Zone.Height = Math.Max(Zone.Height, s.Height + 10)
-        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
         If Not simpleDesign Then
             gr.FillRectangle(bw, Zone)
-            gr.DrawLine(If(pushed, pb, pw), Zone.X, Zone.Y, r, Zone.Y)
-            gr.DrawLine(If(pushed, pb, pw), Zone.X, Zone.Y, Zone.X, b)
-            gr.DrawLine(If(pushed, pw, pb), Zone.X, b, r, b)
-            gr.DrawLine(If(pushed, pw, pb), r, Zone.Y, r, b)
+            DrawBevel(gr, Zone, If(pushed, pb, pw), If(pushed, pw, pb))
         ElseIf pushed Then
             gr.DrawRectangle(pb, Zone.X, Zone.Y, Zone.Width - 1, Zone.Height - 1)
         End If

@@ -88,14 +88,10 @@ Public Class CfgListEntryZone
     ''' </summary>
     Public Overrides Sub Render(ByRef gr As System.Drawing.Graphics, ByRef bmp As System.Drawing.Bitmap)
         gr.FillRectangle(Brushes.White, Zone)
-        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
         If isSelected Then
-            gr.DrawLine(pb, Zone.X, Zone.Y, r, Zone.Y)
-            gr.DrawLine(pb, Zone.X, Zone.Y, Zone.X, b)
-            gr.DrawLine(pw, Zone.X, b, r, b)
-            gr.DrawLine(pw, r, Zone.Y, r, b)
+            DrawBevel(gr, Zone, pb, pw)
         Else
-            gr.DrawLine(pg, Zone.X, b, r, b)
+            gr.DrawLine(pg, Zone.X, Zone.Bottom - 1, Zone.Right - 1, Zone.Bottom - 1)
         End If
         rect = New Rectangle(Zone.Right - Zone.Height, Zone.Y, Zone.Height, Zone.Height)
         Dim box As Rectangle = Rectangle.Inflate(rect, -Zone.Height \ 4, -Zone.Height \ 4)

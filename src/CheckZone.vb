@@ -87,12 +87,8 @@ Public Class CheckZone
         Dim s As Size = gTitle.getSize(gr)
         Zone.Width = Math.Max(Zone.Width, 2 * s.Height + s.Width + 10)
         Zone.Height = Math.Max(Zone.Height, s.Height + 10)
-        Dim r As Integer = Zone.Right - 1, b As Integer = Zone.Bottom - 1
         gr.FillRectangle(Brushes.WhiteSmoke, Zone)
-        gr.DrawLine(pw, Zone.X, Zone.Y, r, Zone.Y)
-        gr.DrawLine(pw, Zone.X, Zone.Y, Zone.X, b)
-        gr.DrawLine(pb, Zone.X, b, r, b)
-        gr.DrawLine(pb, r, Zone.Y, r, b)
+        DrawBevel(gr, Zone, pw, pb)
         Dim box As New Rectangle(Zone.X + 5, CInt(Zone.Y + (Zone.Height - s.Height) / 2), s.Height, s.Height)
         gr.FillRectangle(Brushes.White, box)
         gr.DrawRectangle(pb, box)

@@ -56,6 +56,17 @@ Partial Public Class ZoneGUI
         End Get
     End Property
     ''' <summary>
+    ''' A bevel on the edges of rect: top and left in the first pen, bottom and right in the second;
+    ''' a light first pen looks raised, a dark one sunken.
+    ''' </summary>
+    Protected Shared Sub DrawBevel(ByVal gr As Graphics, ByVal rect As Rectangle, ByVal topLeft As Pen, ByVal bottomRight As Pen)
+        Dim r As Integer = rect.Right - 1, b As Integer = rect.Bottom - 1
+        gr.DrawLine(topLeft, rect.X, rect.Y, r, rect.Y)
+        gr.DrawLine(topLeft, rect.X, rect.Y, rect.X, b)
+        gr.DrawLine(bottomRight, rect.X, b, r, b)
+        gr.DrawLine(bottomRight, r, rect.Y, r, b)
+    End Sub
+    ''' <summary>
     ''' Buffer covers the whole drawing area, not just the zone. It is rebuilt only when missing
     ''' or when the drawing size changed.
     ''' </summary>
