@@ -3,13 +3,8 @@ Imports System.IO
 Public Class BookmarkTests
 
     Private Function NewMap(ByVal form As frmMain) As MapZone
-        Dim map As New MapZone("map")
-        map.MainForm = form
-        map.GraphicsSize = New Size(480, 640)
-        map.processConfig()
-        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
-            map.Render(gr, screen)
-        End Using
+        Dim map As MapZone = TestSetup.NewMap(form)
+        TestSetup.Render(map)
         Return map
     End Function
 

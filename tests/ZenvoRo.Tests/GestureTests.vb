@@ -7,18 +7,10 @@ Public Class GestureTests
 
     Private Function NewMap() As MapZone
         TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
-        Dim map As New MapZone("map")
-        map.GraphicsSize = New Size(480, 640)
-        map.processConfig()
-        Render(map)
+        Dim map As MapZone = TestSetup.NewMap()
+        TestSetup.Render(map)
         Return map
     End Function
-
-    Private Sub Render(ByVal map As MapZone)
-        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
-            map.Render(gr, screen)
-        End Using
-    End Sub
 
     Private Function Finger(ByVal x As Integer, ByVal y As Integer, Optional ByVal slot As Integer = 0, Optional ByVal fingers() As MouseState = Nothing) As MouseState()
         If fingers Is Nothing Then fingers = New MouseState(3) {}
@@ -50,7 +42,7 @@ Public Class GestureTests
         Dim map As MapZone = NewMap()
         map.KeyDown(Keys.F2)
         Assert.Equal(16, TestSetup.GetPrivate(map, "myZoom"))
-        Render(map)
+        TestSetup.Render(map)
         map.KeyDown(Keys.F1)
         Assert.Equal(15, TestSetup.GetPrivate(map, "myZoom"))
         map.Dispose()
@@ -63,7 +55,7 @@ Public Class GestureTests
         map.MouseDown(0, Finger(400, 320))
         map.DoubleClick(0, Finger(400, 320))
         map.MouseUp(0, Finger(400, 320))
-        Render(map)
+        TestSetup.Render(map)
         Assert.True(Center(map).Longitude > before)
         Dim centred As Double = Center(map).Longitude
         map.MouseDown(0, Finger(240, 320))

@@ -22,21 +22,18 @@ Public Class LocationTests
         File.WriteAllText(track, "49.3946 8.6814 110 45 8 6 9" & vbLf & "49.4 8.701 117 30 6 8 11" & vbLf)
         Environment.SetEnvironmentVariable("ZENVORO_GPS", track)
         TestSetup.Settings(New Coordinates(8.69, 49.39), 15).Save("gps", True)
-        Dim map As New MapZone("map")
-        map.GraphicsSize = New Size(480, 640)
-        map.processConfig()
+        Dim map As MapZone = TestSetup.NewMap()
         Assert.True(WaitFor(Function() CType(TestSetup.GetPrivate(map, "Coords"), Coordinates).Longitude = 8.701, 5))
         Assert.Equal(49.4, CType(TestSetup.GetPrivate(map, "Coords"), Coordinates).Latitude)
         ' A touch leaves follow mode; the map, here the touch's green cross, still moves under the
         ' follow-me button that the touch shows.
         Dim fingers(3) As MouseState
         fingers(0).Position = New Point(300, 200)
-        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
-            map.MouseDown(0, fingers)
-            map.Render(gr, screen)
-            fingers(0).Position = New Point(200, 200)
-            map.MouseMove(0, fingers)
-            map.Render(gr, screen)
+        map.MouseDown(0, fingers)
+        TestSetup.Render(map)
+        fingers(0).Position = New Point(200, 200)
+        map.MouseMove(0, fingers)
+        Using screen As Bitmap = TestSetup.Render(map)
             Assert.Equal(Color.Green.ToArgb(), screen.GetPixel(200, 200).ToArgb())
         End Using
         map.Dispose()

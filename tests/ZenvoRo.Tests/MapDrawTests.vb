@@ -18,8 +18,7 @@ Public Class MapDrawTests
         End Using
         map.processConfig()
 
-        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
-            map.Render(gr, screen)
+        Using screen As Bitmap = TestSetup.Render(map)
             ' The view centre lies on the cached tile; the tile above it is not cached and shows the
             ' light gray of a missing tile.
             Assert.Equal(Color.Magenta.ToArgb(), screen.GetPixel(240, 320).ToArgb())

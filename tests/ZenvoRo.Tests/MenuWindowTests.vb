@@ -7,14 +7,6 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class MenuWindowTests
 
-    Private Function NewMap(Optional ByVal form As frmMain = Nothing) As MapZone
-        Dim map As New MapZone("map")
-        map.MainForm = form
-        map.GraphicsSize = New Size(480, 640)
-        map.processConfig()
-        Return map
-    End Function
-
     Private Sub Menu(ByVal map As MapZone, ByVal button As String)
         TestSetup.CallPrivate(map, "zMenu_ButtonClicked", New ButtonZone(button, ""))
     End Sub
@@ -28,7 +20,7 @@ Public Class MenuWindowTests
     Public Sub ChosenAddedAndRemovedMapsSwitchTheTilesAndRewriteMapsXml()
         TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
         Dim form As New frmMain
-        Dim map As MapZone = NewMap(form)
+        Dim map As MapZone = TestSetup.NewMap(form)
         Dim maps As Maps.maps = TestSetup.GetPrivate(map, "cMaps")
         Menu(map, "mmaps")
         Click(TestSetup.GetPrivate(map, "_zMaps"), "zAdd_Clicked")
@@ -63,15 +55,13 @@ Public Class MenuWindowTests
     <Fact>
     Public Sub ClosedSettingsApplyAndComeBackAtTheNextStart()
         Dim cfg As FileAccess = TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
-        Dim map As MapZone = NewMap()
+        Dim map As MapZone = TestSetup.NewMap()
         Menu(map, "msettings")
         Dim settings As SettingsZone = TestSetup.GetPrivate(map, "_zSettings")
         TestSetup.CallPrivate(settings, "zList_BoxChanged", "miles", True)
         Click(settings, "zClose_Clicked")
         Assert.Null(TestSetup.GetPrivate(map, "_zSettings"))
-        Using screen As New Bitmap(480, 640), gr As Graphics = GraphicsExtension.FromImage(screen)
-            map.Render(gr, screen)
-        End Using
+        TestSetup.Render(map)
         Assert.True(CType(TestSetup.GetPrivate(map, "zScale"), ScaleZone).Miles)
         ' Leaving the program writes the settings file the next start reads.
         map.updateConfig()
@@ -91,7 +81,7 @@ Public Class MenuWindowTests
         TestSetup.UseStubServer()
         Directory.CreateDirectory(Path.Combine(Helper.ApplicationData, "languages"))
         Using boxes As New MessageBoxAnswers(DialogResult.OK)
-            Dim map As MapZone = NewMap()
+            Dim map As MapZone = TestSetup.NewMap()
             Menu(map, "msettings")
             Click(TestSetup.GetPrivate(map, "_zSettings"), "zLanguages_Clicked")
             Dim langs As LanguagesZone = TestSetup.GetPrivate(map, "_zLanguages")

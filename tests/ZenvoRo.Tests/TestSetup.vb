@@ -34,13 +34,12 @@ Module TestSetup
         Return cfg
     End Function
 
-    ''' <summary>
-    ''' Calls a private method of the program's object, as its events would.
     Private stub As Process
 
     ''' <summary>
-    ''' Starts the stub server of stubs/StubServer once, with its state in Card, and sends every
-    ''' request of the program there, as http_proxy does for the program.
+    ''' Starts the stub server of stubs/StubServer once, with its state in Card and offering version
+    ''' 1.6.0.0 to About's updates, and sends every request of the program there, as http_proxy
+    ''' does for the program.
     ''' </summary>
     Public Sub UseStubServer()
         If stub IsNot Nothing Then Return
@@ -49,6 +48,7 @@ Module TestSetup
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         info.EnvironmentVariables("STUB_STATE") = Path.Combine(Card, "stubstate")
+        info.EnvironmentVariables("STUB_VERSION") = "1.6.0.0"
         stub = Process.Start(info)
         stub.StandardOutput.ReadLine()
         stub.StandardOutput.ReadLine()
@@ -56,6 +56,30 @@ Module TestSetup
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 3197)
     End Sub
 
+    ''' <summary>
+    ''' A map zone as the form makes it, full screen, with the settings read.
+    ''' </summary>
+    Public Function NewMap(Optional ByVal form As frmMain = Nothing) As MapZone
+        Dim map As New MapZone("map")
+        map.MainForm = form
+        map.GraphicsSize = New Size(480, 640)
+        map.processConfig()
+        Return map
+    End Function
+
+    ''' <summary>
+    ''' One frame of the map, drawn as the form draws it.
+    ''' </summary>
+    Public Function Render(ByVal map As MapZone) As Bitmap
+        Dim screen As New Bitmap(480, 640)
+        Using gr As Graphics = GraphicsExtension.FromImage(screen)
+            map.Render(gr, screen)
+        End Using
+        Return screen
+    End Function
+
+    ''' <summary>
+    ''' Calls a private method of the program's object, as its events would.
     ''' </summary>
     Public Function CallPrivate(ByVal obj As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
@@ -68,11 +92,12 @@ End Module
 
 ''' <summary>
 ''' Answers each message box the program shows while it lives, as a tap on the given button, and
-''' keeps the boxes' captions.
+''' keeps the boxes' captions and texts.
 ''' </summary>
 Public Class MessageBoxAnswers
     Implements IDisposable
     Public ReadOnly Captions As New List(Of String)
+    Public ReadOnly Texts As New List(Of String)
     Private ReadOnly answer As DialogResult
     Private WithEvents tick As New Timer With {.Interval = 100, .Enabled = True}
 
@@ -83,6 +108,9 @@ Public Class MessageBoxAnswers
     Private Sub tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
             Captions.Add(f.Text)
+            ' Mono's message box keeps its text in this field.
+            Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If text IsNot Nothing Then Texts.Add(CStr(text.GetValue(f)))
             f.DialogResult = answer
         Next
     End Sub
