@@ -404,12 +404,12 @@ Partial Public Class MapZone
     End Sub
 
     ''' <summary>
-    ''' Accepts a target only above the source's minimum and up to its maximum. The animation runs
+    ''' Accepts a target from the source's minimum up to its maximum. The animation runs
     ''' one step per level of difference, e.g. going from 12 to 14 magnifies twice. Tiles for the
     ''' new level are requested only after the animation.
     ''' </summary>
     Private Sub zoomChanged(ByVal destZoom As Integer)
-        If destZoom > myTiles.Map.zoom.min And destZoom <= myTiles.Map.zoom.max Then
+        If destZoom >= myTiles.Map.zoom.min And destZoom <= myTiles.Map.zoom.max Then
             Me.mapMoving = True
             If destZoom - Me.myZoom > 0 Then zoomInAnimation(destZoom - Me.myZoom)
             If destZoom - Me.myZoom < 0 Then zoomOutAnimation(Me.myZoom - destZoom)

@@ -684,7 +684,7 @@ Partial Public Class TileWorker
                 m.zoom = zoom
                 m.p = tileId
                 m.rect = New Rectangle(0, 0, 256, 256)
-                m = searchMatchingTile(m)
+                If zoom > 1 Then m = searchMatchingTile(m)
                 If m.str.Length > 0 AndAlso isTileInCache(m.zoom, m.p) Then
                     m = translateMTstr(m)
                     Using parent As New Bitmap(New MemoryStream(File.ReadAllBytes(getCachedTile(m.zoom, m.p))))
