@@ -1622,7 +1622,7 @@ Partial Public Class MapZone
             If mapid > 0 Then
                 msg = MsgBox(trans.map.messages.delfolder, 36, trans.map.messages.delmaps)
                 If msg = 6 Then ' yes
-                    IO.Directory.Delete(Me.cMaps.map(mapid).dir, True)
+                    If IO.Directory.Exists(Me.cMaps.map(mapid).dir) Then IO.Directory.Delete(Me.cMaps.map(mapid).dir, True)
                 End If
                 Me.cMaps.map.RemoveAt(mapid)
                 If Me.cfgMap < mapid Then
@@ -1693,6 +1693,8 @@ Partial Public Class MapZone
     ''' returning to the list.
     ''' </summary>
     Private Sub zConfigureMap_MapSave(ByVal id As Int32, ByVal name As String, ByVal url As String, ByVal dir As String) Handles zConfigureMap.MapSave
+        ' As in processConfig, a folder that begins with "osmcache" lies under the storage.
+        If dir.IndexOf("osmcache") = 0 Then dir = IO.Path.Combine(FileAccess.getInstance().Load("storage"), dir)
         If id >= Me.cMaps.map.Count Then
             id = Me.cMaps.map.Count
             Dim m As New Maps.mapsMap

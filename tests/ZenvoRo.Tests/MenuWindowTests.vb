@@ -25,7 +25,7 @@ Public Class MenuWindowTests
         Menu(map, "mmaps")
         Click(TestSetup.GetPrivate(map, "_zMaps"), "zAdd_Clicked")
         Dim editor As ConfigureMapZone = TestSetup.GetPrivate(map, "_zConfigureMap")
-        For Each field In New String() {"textName|Town", "textUrl|http://tiles.town.example/{z}/{x}/{y}.png", "textDir|" & TestSetup.Card & "town"}
+        For Each field In New String() {"textName|Town", "textUrl|http://tiles.town.example/{z}/{x}/{y}.png", "textDir|osmcache\town"}
             CType(TestSetup.GetPrivate(TestSetup.GetPrivate(editor, field.Split("|"c)(0)), "text"), TextBox).Text = field.Split("|"c)(1)
         Next
         Click(editor, "zSave_Clicked")
@@ -34,19 +34,23 @@ Public Class MenuWindowTests
         ' The editor went back to the list; the new map is used and its tiles come from its folder.
         TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscuse", maps.map(5))
         Dim tiles As List(Of Tile) = TestSetup.GetPrivate(map, "TilesList")
-        Assert.StartsWith(TestSetup.Card & "town\", tiles(0).Filename)
+        Assert.StartsWith(TestSetup.Card & "osmcache\town\", tiles(0).Filename)
 
-        Directory.CreateDirectory(TestSetup.Card & "town/15")
+        Directory.CreateDirectory(TestSetup.Card & "osmcache/town/15")
+        Dim town As Maps.mapsMap = maps.map(5), neverShown As Maps.mapsMap = maps.map(3)
         Using boxes As New MessageBoxAnswers(DialogResult.Yes)
             Menu(map, "mmaps")
-            TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", maps.map(5))
+            TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", town)
+            TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", neverShown)
             TestSetup.CallPrivate(TestSetup.GetPrivate(map, "_zMaps"), "menuClicked", "mapscdel", maps.map(0))
-            Assert.Equal(3, boxes.Captions.Count)
+            Assert.Equal(5, boxes.Captions.Count)
         End Using
-        ' The first map stays; the removed one took its folder and the tiles are the first map's again.
-        Assert.Equal(5, maps.map.Count)
+        ' The first map stays; the removed ones took their folders, if made, and the tiles are the
+        ' first map's again.
+        Assert.Equal(4, maps.map.Count)
         Assert.DoesNotContain("tiles.town.example", File.ReadAllText(Path.Combine(Helper.ApplicationData, "maps.xml")))
-        Assert.False(Directory.Exists(TestSetup.Card & "town"))
+        Assert.DoesNotContain("oepnvmap", File.ReadAllText(Path.Combine(Helper.ApplicationData, "maps.xml")))
+        Assert.False(Directory.Exists(TestSetup.Card & "osmcache/town"))
         Assert.StartsWith(maps.map(0).dir, tiles(0).Filename)
         map.Dispose()
         form.Dispose()
