@@ -6,10 +6,10 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartSetsUpTheCardAndTheMapZoomsFromZeroWithTheKeys()
         ' A first start: no settings and no maps.xml yet, and a card without its osmcache folder.
-        CType(TestSetup.GetPrivate(FileAccess.getInstance(), "cfg"), Hashtable).Clear()
-        File.Delete(Path.Combine(Helper.ApplicationData, "maps.xml"))
         Dim card As String = Path.Combine(TestSetup.Card, "firstcard") & "/"
         Dim cfg As FileAccess = FileAccess.getInstance()
+        CType(TestSetup.GetPrivate(cfg, "cfg"), Hashtable).Clear()
+        File.Delete(Path.Combine(Helper.ApplicationData, "maps.xml"))
         Using f As New frmMain, answers As New MessageBoxAnswers(DialogResult.Yes)
             TestSetup.CallPrivate(f, "frmMain_Load", f, EventArgs.Empty)
             Assert.True(File.Exists(Path.Combine(Helper.ApplicationData, "languages", "default.xml")))
