@@ -29,10 +29,6 @@ Public Class AboutTests
         TestSetup.Render(map)
     End Sub
 
-    Private Sub Type(ByVal window As WindowZone, ByVal field As String, ByVal text As String)
-        CType(TestSetup.GetPrivate(TestSetup.GetPrivate(window, field), "text"), TextBox).Text = text
-    End Sub
-
     <Fact>
     Public Sub NewerVersionIsDownloadedToTheCardAndTheProgramClosesForIt()
         ' The card as the splash sets it; its osmcache folder is made at the first start.
@@ -67,7 +63,7 @@ Public Class AboutTests
         Using boxes As New MessageBoxAnswers(DialogResult.Yes)
             Tap(map, TestSetup.GetPrivate(TestSetup.GetPrivate(map, "_zAbout"), "_zFeedback"))
             Dim window As FeedbackZone = TestSetup.GetPrivate(map, "_zFeedback")
-            Type(window, "text", "The ferry to Ostrelingen is missing")
+            TestSetup.Type(window, "text", "The ferry to Ostrelingen is missing")
             Tap(map, TestSetup.GetPrivate(window, "_zSend"))
             ' The minute's usage statistics, whose reply is the answer to the text.
             TestSetup.CallPrivate(map, "fbTimer_Tick", Nothing, EventArgs.Empty)
@@ -86,10 +82,10 @@ Public Class AboutTests
         Using boxes As New MessageBoxAnswers(DialogResult.Yes)
             Tap(map, CType(TestSetup.GetPrivate(map, "_zAbout"), AboutZone).zRegister)
             Dim window As RegisterZone = TestSetup.GetPrivate(map, "_zRegister")
-            Type(window, "textEmail", "driver.ostrelingen@example")
+            TestSetup.Type(window, "textEmail", "driver.ostrelingen@example")
             Tap(map, TestSetup.GetPrivate(window, "_zRegister"))
             Assert.False(File.Exists(registrations))
-            Type(window, "textEmail", "driver@ostrelingen.example")
+            TestSetup.Type(window, "textEmail", "driver@ostrelingen.example")
             Tap(map, TestSetup.GetPrivate(window, "_zRegister"))
             ' No donation is on record, so the server refuses; the window stays open.
             Assert.Equal({ZoneGUI.Trans.general.messages.downloads, ZoneGUI.Trans.register.messages.invalid, ZoneGUI.Trans.general.messages.error}, boxes.Texts)

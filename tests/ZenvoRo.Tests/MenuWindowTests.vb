@@ -26,7 +26,7 @@ Public Class MenuWindowTests
         Click(TestSetup.GetPrivate(map, "_zMaps"), "zAdd_Clicked")
         Dim editor As ConfigureMapZone = TestSetup.GetPrivate(map, "_zConfigureMap")
         For Each field In New String() {"textName|Town", "textUrl|http://tiles.town.example/{z}/{x}/{y}.png", "textDir|osmcache\town"}
-            CType(TestSetup.GetPrivate(TestSetup.GetPrivate(editor, field.Split("|"c)(0)), "text"), TextBox).Text = field.Split("|"c)(1)
+            TestSetup.Type(editor, field.Split("|"c)(0), field.Split("|"c)(1))
         Next
         Click(editor, "zSave_Clicked")
         Assert.Contains("http://tiles.town.example/", File.ReadAllText(Path.Combine(Helper.ApplicationData, "maps.xml")))

@@ -85,6 +85,13 @@ Module TestSetup
         Return obj.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
     End Function
 
+    ''' <summary>
+    ''' Types a text into a text field of the program's window, as the keyboard would.
+    ''' </summary>
+    Public Sub Type(ByVal window As WindowZone, ByVal field As String, ByVal text As String)
+        CType(GetPrivate(GetPrivate(window, field), "text"), TextBox).Text = text
+    End Sub
+
     Public Function GetPrivate(ByVal obj As Object, ByVal name As String) As Object
         Return obj.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
     End Function
