@@ -140,8 +140,16 @@ Public Class AboutZone
         RaiseEvent CloseForUpdate()
     End Sub
 
+    Private Function IsNewerVersion(ByVal remote As String, ByVal local As String) As Boolean
+        Try
+            Return New Version(remote).CompareTo(New Version(local)) > 0
+        Catch
+            Return remote <> local
+        End Try
+    End Function
+
     Private Sub myVersionWorker_GotVersionResponse(ByVal vi As ZenvoRo.OMMUpdate.VersionInfo) Handles myVersionWorker.GotVersionResponse
-        If vi.version <> version Then
+        If IsNewerVersion(vi.version, version) Then
             Dim r As MsgBoxResult = MsgBox("Newer version available!" + vbNewLine + vbNewLine + Trans.about.install, vbYesNo Or vbQuestion, "Stable Build")
             If r = vbYes Then
                 downloadingCab = True
