@@ -131,7 +131,7 @@ Public Class ConfigureMapZone
     ''' </summary>
     Private Sub zSave_Clicked(ByVal sender As ButtonZone) Handles zSave.Clicked
         Dim dir As String = textDir.getText
-        If dir.Substring(dir.Length - 1) <> "\" Then
+        If Not dir.EndsWith("\") Then
             dir = dir + "\"
         End If
         RaiseEvent MapSave(selected, textName.getText, textUrl.getText, dir)
