@@ -166,7 +166,7 @@ Public Class ConfigureMapZone
         Dim str As String = textDir.getText
         ' Example: "\Maps\osm" becomes "\Maps\osm\", while a value that already ends in a
         ' backslash is kept as it is.
-        If str.Substring(str.Length - 1) <> "\" Then str += "\"
+        If Not str.EndsWith("\") Then str += "\"
         RaiseEvent MapSave(selected, textName.getText, textUrl.getText, str)
     End Sub
 
