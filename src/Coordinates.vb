@@ -57,9 +57,9 @@ Public Class Coordinates
             For i As Integer = 1 To min1.Length
                 Me.Longitude = Me.Longitude / 10
             Next
-            ' A negative degree subtracts the fraction, so "-3,25" gives -3.25; "-0,5" parses its
-            ' degree as 0 and gives 0.5.
-            If deg1 >= 0 Then
+            ' A negative degree subtracts the fraction, so "-3,25" gives -3.25 and "-0,5" gives
+            ' -0.5, since the sign is read from the text.
+            If Not latlon.TrimStart().StartsWith("-") Then
                 Me.Longitude = Me.Longitude + deg1
             Else
                 Me.Longitude = deg1 - Me.Longitude
@@ -71,7 +71,7 @@ Public Class Coordinates
             For i As Integer = 1 To min2.Length
                 Me.Latitude = Me.Latitude / 10
             Next
-            If deg2 >= 0 Then
+            If Not latlat.TrimStart().StartsWith("-") Then
                 Me.Latitude = Me.Latitude + deg2
             Else
                 Me.Latitude = deg2 - Me.Latitude
