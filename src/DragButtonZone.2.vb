@@ -38,7 +38,7 @@ Public Class DragButtonZone
             gText.Clear()
             gText.Add(text)
             Dim gsize As Size = gText.getSize(gr)
-            gText.Location.X = CInt(Zone.Left + (Zone.Width - gsize.Width / 2) / 2)
+            gText.Location.X = CInt(Zone.Left + (Zone.Width - gsize.Width) / 2)
             gText.Location.Y = CInt(Zone.Top + (Zone.Height - gsize.Height) / 2)
             gText.Render(gr)
         End If
