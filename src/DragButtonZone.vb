@@ -35,7 +35,7 @@ Public Class DragButtonZone
             gText.Clear()
             gText.Add(text)
             Dim s As Size = gText.getSize(gr)
-            gText.Location.X = CInt(Zone.Left + (Zone.Width - s.Width / 2) / 2)
+            gText.Location.X = CInt(Zone.Left + (Zone.Width - s.Width) / 2)
             gText.Location.Y = CInt(Zone.Top + (Zone.Height - s.Height) / 2)
             gText.Render(gr)
         End If
