@@ -820,8 +820,8 @@ End Class
 Public Class Serializer
    ''' <summary>
    ''' Namespace passed to XmlSerializer in ToXml and mapped to the empty prefix in GetNamespaces,
-   ''' so serialized elements carry it as their default namespace. FromXml does not pass it, so when
-   ''' reading, the expected element namespace comes only from the types' own serialization mapping.
+   ''' so serialized elements carry it as their default namespace. FromXml passes it as well, so
+   ''' reading expects the same default namespace for elements whose type mapping names none.
    ''' </summary>
    Public Shared ReadOnly Property TargetNamespace() As String
       Get
@@ -907,7 +907,7 @@ Public Class Serializer
     ''' ObjType, makes Deserialize throw InvalidOperationException.
     ''' </summary>
     Public Shared Function FromXml(ByVal Xml As String, ByVal ObjType As Type) As Object
-        Dim Ser As New System.Xml.Serialization.XmlSerializer(ObjType)
+        Dim Ser As New System.Xml.Serialization.XmlSerializer(ObjType, TargetNamespace)
         Dim ReaderSource As New System.IO.StringReader(Xml)
         Dim Reader As New System.Xml.XmlTextReader(ReaderSource)
         ' With no resolver, external resources that the input refers to, such as a DTD or external
