@@ -90,8 +90,11 @@ Public Class GoogleTowerLocationing
             ' Arguments are evaluated left to right, so ReadResponse updates distance before
             ' distance is passed. An exception while reading, or one thrown by a GoogleGotLocation
             ' handler, raises GoogleError instead.
-            RaiseEvent GoogleGotLocation(ReadResponse(response), distance)
-            response.Close()
+            Try
+                RaiseEvent GoogleGotLocation(ReadResponse(response), distance)
+            Finally
+                response.Close()
+            End Try
         Catch ex As Exception
             RaiseEvent GoogleError()
         End Try
@@ -123,12 +126,28 @@ Public Class GoogleTowerLocationing
 
 
         'read all bytes from response stream
-        Dim responseData(CInt(response.ContentLength - 1)) As Byte
-        ' Read may return fewer bytes than asked, so the loop keeps reading until the buffer sized
-        ' from ContentLength is full.
+        Dim responseData() As Byte
         Dim bytesRead As Integer = 0
+        If response.ContentLength >= 0 Then
+            ReDim responseData(CInt(response.ContentLength - 1))
+        Else
+            ' No length was sent, so the stream is read to its end.
+            Dim buffer As New System.IO.MemoryStream
+            Dim chunk(1023) As Byte
+            Dim count As Integer = response.GetResponseStream.Read(chunk, 0, chunk.Length)
+            While count > 0
+                buffer.Write(chunk, 0, count)
+                count = response.GetResponseStream.Read(chunk, 0, chunk.Length)
+            End While
+            responseData = buffer.ToArray()
+            bytesRead = responseData.Length
+        End If
+        ' Read may return fewer bytes than asked, so the loop keeps reading until the buffer sized
+        ' from ContentLength is full, and stops with an exception if the stream ends first.
         While bytesRead < responseData.Length
-            bytesRead += response.GetResponseStream.Read(responseData, bytesRead, responseData.Length - bytesRead)
+            Dim readNow As Integer = response.GetResponseStream.Read(responseData, bytesRead, responseData.Length - bytesRead)
+            If readNow = 0 Then Throw New System.IO.EndOfStreamException()
+            bytesRead += readNow
         End While
 
         dataReceivedCounter = dataReceivedCounter + responseData.Length
@@ -150,10 +169,10 @@ Public Class GoogleTowerLocationing
                     distance += 100
                 End If
 
-                ' Both values are unsigned big-endian integers divided by one million. The one at
+                ' Both values are signed big-endian integers divided by one million. The one at
                 ' offset 11 is the first constructor argument and the one at offset 7 is the
                 ' second.
-                Return New Coordinates(GetCode(responseData, 11) / 1000000.0, GetCode(responseData, 7) / 1000000.0)
+                Return New Coordinates(GetSignedCode(responseData, 11) / 1000000.0, GetSignedCode(responseData, 7) / 1000000.0)
             End If
         End If
         Return New Coordinates
@@ -203,6 +222,13 @@ Public Class GoogleTowerLocationing
         ' Reads four bytes as an unsigned big-endian number, so bytes 0, 0, 1, 2 give 256 + 2 =
         ' 258. The result is a Double so values above Integer.MaxValue stay positive.
         Return data(startIndex) * 16777216.0 + data(startIndex + 1) * 65536.0 + data(startIndex + 2) * 256.0 + data(startIndex + 3)
+    End Function
+
+    Private Function GetSignedCode(ByVal data() As Byte, ByVal startIndex As Integer) As Double
+        ' Reads four bytes as a signed big-endian number in two's complement.
+        Dim value As Double = GetCode(data, startIndex)
+        If value >= 2147483648.0 Then value -= 4294967296.0
+        Return value
     End Function
 
     Private Sub Shift(ByVal data() As Byte, ByVal startIndex As Integer, ByVal leftOperand As Integer)
