@@ -42,7 +42,9 @@ Public Class GraphicText
     ''' </summary>
     Private Sub Init(ByVal pos As Point, ByVal color As Color, ByVal fontSize As Single, ByVal fntStyle As FontStyle)
         Location = pos
+        myBrush.Dispose()
         myBrush = New SolidBrush(color)
+        myFont.Dispose()
         myFont = New Font(FontFamily.GenericSansSerif, fontSize, fntStyle)
     End Sub
 
