@@ -90,6 +90,7 @@ Public Class GsmWorker
         iInterval = 500 'INIT, will be 5000 after first (successful) run
         iEnabled = True
         queryRunning = False
+        stopAfterQuery = False
         th = New Threading.Thread(AddressOf TimerLoop)
         th.Start()
     End Sub
@@ -174,11 +175,13 @@ Public Class GsmWorker
             End If
 
         Catch ex As Exception
+            ResumeAfterQuery()
             RaiseEvent gsmError()
         End Try
     End Sub
 
     Private Sub google_GoogleError() Handles google.GoogleError
+        lastTower = New CellTower
         ResumeAfterQuery()
     End Sub
 
