@@ -171,14 +171,14 @@ Module Helper
         Public cbSize As Int32
         Public fMask As Int32
         Public hwnd As IntPtr
-        <MarshalAs(UnmanagedType.LPStr)> Public lpVerb As String
-        <MarshalAs(UnmanagedType.LPStr)> Public lpFile As String
-        <MarshalAs(UnmanagedType.LPStr)> Public lpParameters As String
-        <MarshalAs(UnmanagedType.LPStr)> Public lpDirectory As String
+        <MarshalAs(UnmanagedType.LPWStr)> Public lpVerb As String
+        <MarshalAs(UnmanagedType.LPWStr)> Public lpFile As String
+        <MarshalAs(UnmanagedType.LPWStr)> Public lpParameters As String
+        <MarshalAs(UnmanagedType.LPWStr)> Public lpDirectory As String
         Public nShow As Int32
         Public hInstApp As IntPtr
         Public lpIDList As IntPtr
-        <MarshalAs(UnmanagedType.LPStr)> Public lpClass As String
+        <MarshalAs(UnmanagedType.LPWStr)> Public lpClass As String
         Public hkeyClass As IntPtr
         Public dwHotKey As Int32
         Public hIcon As IntPtr
