@@ -26,9 +26,10 @@ Public Class LanguagesZone
         ' separator.
         lList = IO.Directory.GetFiles(IO.Path.Combine(Helper.ApplicationData, "languages"))
         For Each Filename As String In lList
-            Dim reader As New IO.StreamReader(Filename)
-            Dim t As translation = translation.FromXml(reader.ReadToEnd)
-            reader.Close()
+            Dim t As translation
+            Using reader As New IO.StreamReader(Filename)
+                t = translation.FromXml(reader.ReadToEnd)
+            End Using
             lngList.Add(t)
             Dim tl As New TransList
             tl.title = t.language & " v" & t.version.ToString.Replace(",", ".")
@@ -194,9 +195,10 @@ Public Class LanguagesZone
         lngList.Clear()
 
         For Each Filename In lList
-            Dim reader As New IO.StreamReader(Filename)
-            Dim trans As translation = translation.FromXml(reader.ReadToEnd)
-            reader.Close()
+            Dim trans As translation
+            Using reader As New IO.StreamReader(Filename)
+                trans = translation.FromXml(reader.ReadToEnd)
+            End Using
             lngList.Add(trans)
             Dim tl As New TransList
             tl.title = trans.language & " v" & trans.version.ToString.Replace(",", ".")
