@@ -33,20 +33,8 @@ Public Class LanguagesZone
         ' Every file in the languages folder is parsed as a translation. Each row title is the
         ' language and version, with a comma decimal separator turned into a dot, so version 1,5
         ' shows as v1.5.
-        Me.lList = IO.Directory.GetFiles(IO.Path.Combine(Helper.ApplicationData, "languages"))
-
-        For Each l In Me.lList
-            Dim sr As New IO.StreamReader(l)
-            Dim tr = Translation.translation.FromXml(sr.ReadToEnd)
-            sr.Close()
-            Me.lngList.Add(tr)
-            Dim it As New OMMFriends.TransList
-            it.title = tr.language + " v" + tr.version.ToString.Replace(",", ".")
-            it.text = tr.author
-            it.filename = l
-            Me.zList.Add(it.title, it.text, False, it.filename)
-            Me.localtl.Add(it)
-        Next
+        Me.rescanLocal()
+        Me.updateControl()
 
         Me.AddZone(Me.zList)
         Me.AddZone(Me.zClose)
@@ -143,6 +131,24 @@ Public Class LanguagesZone
         Next
     End Sub
 
+    Private Sub rescanLocal()
+        Me.lList = IO.Directory.GetFiles(IO.Path.Combine(Helper.ApplicationData, "languages"))
+        Me.localtl.Clear()
+        Me.lngList.Clear()
+        For Each l In Me.lList
+            Dim tr As Translation.translation
+            Using sr As New IO.StreamReader(l)
+                tr = Translation.translation.FromXml(sr.ReadToEnd)
+            End Using
+            Me.lngList.Add(tr)
+            Dim it As New OMMFriends.TransList
+            it.title = tr.language + " v" + tr.version.ToString.Replace(",", ".")
+            it.text = tr.author
+            it.filename = l
+            Me.localtl.Add(it)
+        Next
+    End Sub
+
     Private Sub hideContextMenu()
         Dim context As ContextMenuZone = Me.GetZone("langscontext")
         If Not context Is Nothing Then
@@ -201,24 +207,7 @@ Public Class LanguagesZone
 
         ' The folder is rescanned so the new file appears among the installed rows. servertl is
         ' kept, so the server rows stay listed.
-        Me.lList = IO.Directory.GetFiles(IO.Path.Combine(Helper.ApplicationData, "languages"))
-        Me.localtl.Clear()
-        Me.lngList.Clear()
-
-        For Each l In Me.lList
-            Dim sr As New IO.StreamReader(l)
-            Dim tr = Translation.translation.FromXml(sr.ReadToEnd)
-            sr.Close()
-            Me.lngList.Add(tr)
-
-            Dim it As New OMMFriends.TransList
-            it.title = tr.language + " v" + tr.version.ToString.Replace(",", ".")
-            it.text = tr.author
-            it.filename = l
-
-            Me.localtl.Add(it)
-
-        Next
+        Me.rescanLocal()
 
 
         Me.updateControl()
@@ -240,9 +229,9 @@ Public Class LanguagesZone
                     newTrans = Nothing
                 End Try
             Else
-                Dim sr As New IO.StreamReader(entry)
-                newTrans = Translation.translation.FromXml(sr.ReadToEnd)
-                sr.Close()
+                Using sr As New IO.StreamReader(entry)
+                    newTrans = Translation.translation.FromXml(sr.ReadToEnd)
+                End Using
             End If
             ' Translations whose ommversion is below 1.5 are refused.
             If Not newTrans Is Nothing AndAlso (newTrans.ommversion < 1.5) Then
@@ -263,6 +252,9 @@ Public Class LanguagesZone
 
                 If IO.File.Exists(fnoldu) Then IO.File.Delete(fnoldd) Else IO.File.Move(fnoldd, fnoldu)
                 IO.File.Move(fnnewd, fnoldd)
+                Me.rescanLocal()
+                Me.updateControl()
+                Me.RedrawRequest()
                 ' The new translation takes effect at once, so the restart message already uses
                 ' its wording.
                 Trans = newTrans
