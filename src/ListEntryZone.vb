@@ -152,6 +152,7 @@ Public Class ListEntryZone
     Public Overrides Sub Dispose()
         MyBase.Dispose()
         Me.gTitle.Dispose()
+        Me.gText.Dispose()
         Me.pw.Dispose()
         Me.pb.Dispose()
         Me.pg.Dispose()
