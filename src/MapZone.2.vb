@@ -278,6 +278,7 @@ Partial Public Class MapZone
             If zSettings IsNot Nothing Then zSettings.lastHash = ""
             Me.ImmediateRedrawRequest()
         Next
+        gr.Dispose()
         blockUpdates = False
     End Sub
 
