@@ -450,7 +450,6 @@ Partial Public Class MapZone
         Me.blockUpdates = True
         If Me.zoomBmp Is Nothing Then Me.zoomBmp = New Bitmap(Me.memBmp.Width, Me.memBmp.Height)
         If Me.zoomGr Is Nothing Then Me.zoomGr = GraphicsExtension.FromImage(Me.zoomBmp)
-        Dim dst As Graphics = Graphics.FromImage(Me.zoomBmp)
         Dim i As Int32
         For i = 0 To factor - 1
             Dim src As New Rectangle(0, 0, Me.memBmp.Width / 2, Me.memBmp.Height / 2)
@@ -1078,7 +1077,7 @@ Partial Public Class MapZone
         If Me.AskForInternet() Then
             Me.DisableMenu()
             If Me.zRegister Is Nothing Then
-                Me.zRegister = New RegisterZone("feedback")
+                Me.zRegister = New RegisterZone("register")
             End If
             Me.zRegister.GraphicsSize = Me.GraphicsSize
             Me.zRegister.PrioritizeEvents = True
@@ -2520,6 +2519,7 @@ Partial Public Class MapZone
 
         Me.penRed.Dispose()
         Me.brushGray.Dispose()
+        Me.disposeZoomBmp()
 
         Me.fbTimer.Enabled = False
         Me.fbTimer.Dispose()
