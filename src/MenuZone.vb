@@ -323,7 +323,9 @@ Partial Public Class MenuZone
         ' Enter toggles the menu with the same slide as a drag.
         If key = Keys.Enter Then
             ShowOrHide()
+            Return True
         End If
+        Return False
     End Function
 
     Private Sub ShowOrHide()
