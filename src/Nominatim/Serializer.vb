@@ -54,7 +54,7 @@ Namespace Nominatim
 
 
         Public Shared Function FromXml(ByVal Xml As String, ByVal ObjType As Type) As Object
-            Dim x As New XmlSerializer(ObjType)
+            Dim x As New XmlSerializer(ObjType, TargetNamespace)
             Dim r As New StringReader(Xml)
             Dim Obj As Object
             Dim reader As New XmlTextReader(r)
