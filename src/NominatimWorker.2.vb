@@ -55,6 +55,7 @@ Public Class NominatimWorker
             myRequest.UserAgent = "ZenvoRo/1.3 (contact omm@mail.example; http://omm.example)"
 
             myRequest.BeginGetResponse(New AsyncCallback(AddressOf EndRequestLocation), myRequest)
+            dataSentCounter += (URL(url_counter) & data).Length
 
         Catch ex As Exception
             ' Only failures thrown while creating or starting the request move on to the next
