@@ -62,6 +62,7 @@ Public Class NominatimWorker
             ' The request is passed as AsyncState so that the callback can complete it with
             ' EndGetResponse.
             request.BeginGetResponse(AddressOf EndRequestLocation, request)
+            dataSentCounter += (URL(url_counter) & data).Length
         Catch ex As Exception
             ' Only failures raised before BeginGetResponse returns reach this retry. URL has
             ' one entry, so the first failure makes url_counter equal URL.Length, and
