@@ -484,7 +484,7 @@ Public Class RouteGeometryType
 
     Private _LineStringField As LineStringType
 
-    <System.Xml.Serialization.XmlElementAttribute("LineString", Namespace:="http://www.opengis.net/gml", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)> _
+    <System.Xml.Serialization.XmlElementAttribute("LineString", Namespace:="http://www.opengis.net/gml", Form:=System.Xml.Schema.XmlSchemaForm.Qualified)> _
     Public Property _LineString() As LineStringType
         Get
             Return Me._LineStringField
