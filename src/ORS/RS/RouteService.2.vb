@@ -828,10 +828,10 @@ Namespace ORS.RS
         <XmlTextAttribute()> _
         Public Property Value() As String
             Get
-                Return __Value.ToString
+                Return __Value.ToString(System.Globalization.CultureInfo.InvariantCulture)
             End Get
             Set(ByVal Value As String)
-                __Value = Decimal.Parse(Value)
+                __Value = Decimal.Parse(Value, System.Globalization.CultureInfo.InvariantCulture)
             End Set
         End Property
 
