@@ -1358,10 +1358,10 @@ Namespace ORS.RS
 		<System.Xml.Serialization.XmlTextAttribute()>  _
 		Public Property Value() As String
 			Get
-				Return Me.__Value.ToString
+				Return Me.__Value.ToString(System.Globalization.CultureInfo.InvariantCulture)
 			End Get
 			Set
-				Me.__Value = Decimal.Parse(value)
+				Me.__Value = Decimal.Parse(value, System.Globalization.CultureInfo.InvariantCulture)
 			End Set
 		End Property
 		
