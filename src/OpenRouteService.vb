@@ -36,7 +36,7 @@ Public Class OpenRouteService
                 NomiWorker.getLocation(freeFormAddress)
             Else
                 url_counter = 0
-                data = System.Text.Encoding.UTF8.GetBytes("FreeFormAdress=" & ffa & "&MaxResponse=25&_=")
+                data = System.Text.Encoding.UTF8.GetBytes("FreeFormAdress=" & Uri.EscapeDataString(ffa) & "&MaxResponse=25&_=")
                 startRequest()
             End If
         End If
@@ -89,7 +89,9 @@ Public Class OpenRouteService
             w.BeginGetRequestStream(AddressOf GetRequestStreamCallback, w)
         Catch ex As Exception
             url_counter += 1
-            setXLSRequest()
+            If (url_counter >= 2) Then
+                setXLSRequest()
+            End If
             If (url_counter = LUS_URL.Length) Then
                 use_nominatim = True
                 RaiseEvent errorAddress()
@@ -106,15 +108,20 @@ Public Class OpenRouteService
             Dim w As System.Net.HttpWebRequest = DirectCast(result.AsyncState, System.Net.HttpWebRequest)
             Dim stream As System.IO.Stream = w.EndGetRequestStream(result)
 
-            stream.Write(data, 0, data.Length)
-            stream.Close()
+            Try
+                stream.Write(data, 0, data.Length)
+            Finally
+                stream.Close()
+            End Try
 
             dataSentCounter += data.Length
 
             w.BeginGetResponse(AddressOf EndRequestLocation, w)
         Catch ex As Exception
             url_counter += 1
-            setXLSRequest()
+            If (url_counter >= 2) Then
+                setXLSRequest()
+            End If
             If (url_counter = LUS_URL.Length) Then
                 use_nominatim = True
                 RaiseEvent errorAddress()
