@@ -38,8 +38,8 @@ Public Class Route
         Dim buf As Point
         For i = 0 To Line.Count - 1
             buf = New Point()
-            buf.Y = CInt(Zone.Y + Math.Round(((Zone.Height - Zone.Y) / (viewCoords.TopLeft.Latitude - viewCoords.BottomRight.Latitude)) * (viewCoords.TopLeft.Latitude - Line(i).Latitude)))
-            buf.X = CInt(Zone.X + Math.Round(((Zone.Width - Zone.X) / (viewCoords.BottomRight.Longitude - viewCoords.TopLeft.Longitude)) * (Line(i).Longitude - viewCoords.TopLeft.Longitude)))
+            buf.Y = CInt(Zone.Y + Math.Round((Zone.Height / (viewCoords.TopLeft.Latitude - viewCoords.BottomRight.Latitude)) * (viewCoords.TopLeft.Latitude - Line(i).Latitude)))
+            buf.X = CInt(Zone.X + Math.Round((Zone.Width / (viewCoords.BottomRight.Longitude - viewCoords.TopLeft.Longitude)) * (Line(i).Longitude - viewCoords.TopLeft.Longitude)))
             output.Add(buf)
         Next
         Return output.ToArray()
