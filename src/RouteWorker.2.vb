@@ -28,6 +28,17 @@ Public Class RouteWorker
     ''' Counts "Server is busy" answers, so each service is retried once before the next is tried.
     ''' </summary>
     Private busy As Integer = 0
+    ''' <summary>
+    ''' Aborts the current request once its time runs out, so the lookup moves to the next service.
+    ''' </summary>
+    Private routeTimer As System.Threading.Timer
+    Private Sub armTimeout(ByVal request As HttpWebRequest)
+        If Not routeTimer Is Nothing Then routeTimer.Dispose()
+        routeTimer = New System.Threading.Timer(AddressOf AbortRequest, request, 15000, System.Threading.Timeout.Infinite)
+    End Sub
+    Private Sub AbortRequest(ByVal state As Object)
+        CType(state, HttpWebRequest).Abort()
+    End Sub
     Private ReadOnly Property YOURS() As Boolean
         Get
             Return url_counter = 0
@@ -161,6 +172,7 @@ Public Class RouteWorker
                 request.Method = "GET"
                 request.Headers("X-Yours-client") = "ZenvoRo"
                 dataSentCounter += YOURS_data.Length
+                armTimeout(request)
                 request.BeginGetResponse(AddressOf EndRequestLocation, request)
                 RaiseEvent CalculatingRoute()
             Else
@@ -177,6 +189,7 @@ Public Class RouteWorker
                 ' Must match the bytes written in GetRequestStreamCallback, so data may not change
                 ' in between.
                 request.ContentLength = data.Length
+                armTimeout(request)
                 request.BeginGetRequestStream(AddressOf GetRequestStreamCallback, request)
             End If
         Catch ex As Exception
@@ -200,8 +213,11 @@ Public Class RouteWorker
             Helper.IdleTimerReset()
             Dim request As HttpWebRequest = result.AsyncState
             Dim postStream As Stream = request.EndGetRequestStream(result)
-            postStream.Write(data, 0, data.Length)
-            postStream.Close()
+            Try
+                postStream.Write(data, 0, data.Length)
+            Finally
+                postStream.Close()
+            End Try
             dataSentCounter += data.Length
             request.BeginGetResponse(AddressOf EndRequestLocation, request)
             RaiseEvent CalculatingRoute()
@@ -228,6 +244,7 @@ Public Class RouteWorker
             Helper.IdleTimerReset()
             request = result.AsyncState
             response = request.EndGetResponse(result)
+            If Not routeTimer Is Nothing Then routeTimer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
             sdata = response.GetResponseStream()
             read = New StreamReader(sdata)
             Dim xml As String = read.ReadToEnd()
@@ -254,6 +271,7 @@ Public Class RouteWorker
                 RaiseEvent GotRoute(xml)
             End If
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso Not CType(ex, WebException).Response Is Nothing Then CType(ex, WebException).Response.Close()
             url_counter += 1
             If url_counter > 2 Then Call setXLSRequest()
             If url_counter = RS_URL.Length Then
