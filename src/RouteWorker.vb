@@ -33,6 +33,17 @@ Public Class RouteWorker
     ''' reply also resets it.
     ''' </summary>
     Private busy As Integer = 0
+    ''' <summary>
+    ''' Aborts the current request once its time runs out, so the lookup moves to the next server.
+    ''' </summary>
+    Private routeTimer As System.Threading.Timer
+    Private Sub armTimeout(ByVal request As HttpWebRequest)
+        If Not routeTimer Is Nothing Then routeTimer.Dispose()
+        routeTimer = New System.Threading.Timer(AddressOf AbortRequest, request, request.Timeout, System.Threading.Timeout.Infinite)
+    End Sub
+    Private Sub AbortRequest(ByVal state As Object)
+        CType(state, HttpWebRequest).Abort()
+    End Sub
 
     Private ReadOnly Property YOURS() As Boolean
         Get
@@ -179,7 +190,7 @@ Public Class RouteWorker
 
             rpt = New ORS.RS.RoutePlanType
             rpt.WayPointList = wplt
-            rpt.RoutePreference = ORS.RS.RoutePreferenceType.Fastest
+            rpt.RoutePreference = pdd
 
             dtr = New ORS.RS.DetermineRouteRequestType
             dtr.distanceUnit = ORS.RS.DistanceUnitType.KM
@@ -226,6 +237,7 @@ Public Class RouteWorker
                 ' Adds only the character count of the query string, leaving out the base address
                 ' and the headers.
                 dataSentCounter += YOURS_data.Length
+                armTimeout(Request)
                 Request.BeginGetResponse(AddressOf EndRequestLocation, Request)
                 ' CalculatingRoute fires here for GET and in GetRequestStreamCallback for POST, so
                 ' each attempt raises it once, after the request is under way.
@@ -246,6 +258,7 @@ Public Class RouteWorker
                 ' ContentLength must equal the number of bytes written later, so data must already
                 ' hold the XML when url_counter is 3.
                 Request.ContentLength = data.Length
+                armTimeout(Request)
                 Request.BeginGetRequestStream(AddressOf GetRequestStreamCallback, Request)
             End If
         Catch ex As Exception
@@ -269,9 +282,9 @@ Public Class RouteWorker
         Try
             Helper.IdleTimerReset()
             Dim request As HttpWebRequest = CType(result.AsyncState, HttpWebRequest)
-            Dim postStream As Stream = request.EndGetRequestStream(result)
-            postStream.Write(data, 0, data.Length)
-            postStream.Close()
+            Using postStream As Stream = request.EndGetRequestStream(result)
+                postStream.Write(data, 0, data.Length)
+            End Using
             ' Adds UTF-8 byte counts here, whereas the GET path adds characters.
             dataSentCounter += data.Length
 
@@ -308,6 +321,7 @@ Public Class RouteWorker
             ReceiveStream = response.GetResponseStream()
             sr = New StreamReader(ReceiveStream)
             Dim html_RouteResponse As String = sr.ReadToEnd()
+            routeTimer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
             ' Adds decoded characters, not bytes received.
             dataReceivedCounter += html_RouteResponse.Length
             Helper.IdleTimerReset()
@@ -338,6 +352,7 @@ Public Class RouteWorker
             End If
 
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             url_counter += 1
             If url_counter > 2 Then
                 'switch into the XLS request
