@@ -279,7 +279,7 @@ Public Class OpenRouteService
             NomiWorker.getLocation(freeFormAddress)
         Else
             url_counter = 0
-            data = Encoding.UTF8.GetBytes("FreeFormAdress=" & ffa & "&MaxResponse=25&_=")
+            data = Encoding.UTF8.GetBytes("FreeFormAdress=" & Uri.EscapeDataString(ffa) & "&MaxResponse=25&_=")
             startRequest()
         End If
     End Sub
@@ -320,8 +320,8 @@ Public Class OpenRouteService
     ''' <summary>
     ''' Opens an asynchronous POST to LUS_URL(url_counter) with a 30-second timeout. The body is
     ''' written later in GetRequestStreamCallback, so ContentLength has to be taken from data now.
-    ''' If setup throws, the counter advances, the XML body is built, and the method calls itself
-    ''' for the next server.
+    ''' If setup throws, the counter advances, the XML body is built once both form servers are
+    ''' passed, and the method calls itself for the next server.
     ''' </summary>
     Private Sub startRequest()
         Try
@@ -342,7 +342,7 @@ Public Class OpenRouteService
 
         Catch e As Exception
             url_counter += 1
-            setXLSRequest()
+            If url_counter >= 2 Then setXLSRequest()
             ' With three servers, a failure at index 2 makes the counter 3, which equals the
             ' length, so no server is left and the lookup ends with errorAddress.
             If url_counter = LUS_URL.Length Then
@@ -365,13 +365,16 @@ Public Class OpenRouteService
             Helper.IdleTimerReset()
             Dim wr As HttpWebRequest = CType(result.AsyncState, HttpWebRequest)
             Dim stream As Stream = wr.EndGetRequestStream(result)
-            stream.Write(data, 0, data.Length)
-            stream.Close()
+            Try
+                stream.Write(data, 0, data.Length)
+            Finally
+                stream.Close()
+            End Try
             dataSentCounter += data.Length
             wr.BeginGetResponse(New AsyncCallback(AddressOf EndRequestLocation), wr)
         Catch e As Exception
             url_counter += 1
-            setXLSRequest()
+            If url_counter >= 2 Then setXLSRequest()
             If url_counter = LUS_URL.Length Then
                 ' wechselt sicherheitshalber zu nominatim
                 use_nominatim = True
@@ -492,8 +495,8 @@ Public Class Route
         Dim p As New List(Of Point)
         For l As Integer = 0 To Line.Count - 1
             Dim pt As New Point()
-            pt.Y = CType(Zone.Y + Math.Round((Zone.Height - Zone.Y) / (viewCoords.TopLeft.Latitude - viewCoords.BottomRight.Latitude) * (viewCoords.TopLeft.Latitude - Line(l).Latitude)), Integer)
-            pt.X = CType(Zone.X + Math.Round((Zone.Width - Zone.X) / (viewCoords.BottomRight.Longitude - viewCoords.TopLeft.Longitude) * (Line(l).Longitude - viewCoords.TopLeft.Longitude)), Integer)
+            pt.Y = CType(Zone.Y + Math.Round(Zone.Height / (viewCoords.TopLeft.Latitude - viewCoords.BottomRight.Latitude) * (viewCoords.TopLeft.Latitude - Line(l).Latitude)), Integer)
+            pt.X = CType(Zone.X + Math.Round(Zone.Width / (viewCoords.BottomRight.Longitude - viewCoords.TopLeft.Longitude) * (Line(l).Longitude - viewCoords.TopLeft.Longitude)), Integer)
             If pinchFactor <> 1 Then
                 ' Scales relative to the top-left of pinchRect: with factor 2 and pinchRect.X 50,
                 ' an X of 100 becomes 100.
