@@ -25,8 +25,8 @@ Partial Public Class TileWorker
         For i As Integer = 0 To zoom - 1
             Dim v1 As Integer = x Mod 2
             Dim v2 As Integer = y Mod 2
-            x = x / 2
-            y = y / 2
+            x = x \ 2
+            y = y \ 2
             quadstring.Insert(0, lookup(v1 * 2 + v2))
         Next
         quadstring.Insert(0, "t")
@@ -67,7 +67,9 @@ Partial Public Class TileWorker
         url = url.Replace("{MS_DIGIT}", CType(((p.Y And 3) << 1) + (p.X And 1), Integer).ToString)
 
         ' Next(1, 3) excludes 3, so this is 1 or 2.
-        url = url.Replace("{Y_DIGIT}", rand.Next(1, 3).ToString)
+        SyncLock rand
+            url = url.Replace("{Y_DIGIT}", rand.Next(1, 3).ToString)
+        End SyncLock
 
         ' (3X + Y) And 7 is 0 to 7, never past the 7 characters of "Galileo". X 1, Y 2 gives
         ' "Galil".
@@ -81,7 +83,9 @@ Partial Public Class TileWorker
         url = url.Replace("{MS_QUADCODE}", msvecphoto)
         ' Replace evaluates rand.Next once, so every "*" in the template gets the same digit, 0 to
         ' 3, for this call.
-        url = url.Replace("*", rand.Next(4).ToString)
+        SyncLock rand
+            url = url.Replace("*", rand.Next(4).ToString)
+        End SyncLock
 
         Return url
     End Function
@@ -129,17 +133,22 @@ Partial Public Class TileWorker
         RaiseEvent Log("downloadTile: " & zoom.ToString & ", " & p.X.ToString & ":" & p.Y.ToString)
         RaiseEvent Log("downloadThreads: " & downloadThreads.ToString)
         ' A stack, so the most recently requested tile starts first.
-        TileStack.Push(New QueuedTile(zoom, p, tried))
+        SyncLock TileStack
+            TileStack.Push(New QueuedTile(zoom, p, tried))
+        End SyncLock
         DequeueNextDownload()
     End Sub
 
     Private Sub DequeueNextDownload()
         ' At most four requests are in flight; extra tiles wait on TileStack.
-        If downloadThreads < 4 And TileStack.Count > 0 Then
-            Dim qt As QueuedTile = TileStack.Pop
-
-
-            downloadThreads += 1
+        Dim qt As QueuedTile = Nothing
+        SyncLock TileStack
+            If downloadThreads < 4 And TileStack.Count > 0 Then
+                qt = TileStack.Pop
+                downloadThreads += 1
+            End If
+        End SyncLock
+        If qt IsNot Nothing Then
             Try
                 RaiseEvent Log("creating HttpWebRequest() / downloadThreads=" & downloadThreads.ToString)
                 Dim request As HttpWebRequest = CType(WebRequest.Create(getTileUrl(qt.zoom, qt.p)), HttpWebRequest)
@@ -158,7 +167,9 @@ Partial Public Class TileWorker
                 RaiseEvent Log(e.ToString.Replace(vbCrLf, " | "))
                 ' A request that fails to start frees its slot and is dropped, not re-queued. The
                 ' next waiting tile is tried instead.
-                downloadThreads -= 1
+                SyncLock TileStack
+                    downloadThreads -= 1
+                End SyncLock
                 DequeueNextDownload()
                 RaiseEvent StatsChanged()
             End Try
@@ -181,6 +192,7 @@ Partial Public Class TileWorker
         Dim response As HttpWebResponse = Nothing
         Dim rs As RequestState = CType(result.AsyncState, RequestState)
         Dim responseStream As Stream = Nothing
+        Dim bmpFile As FileStream = Nothing
         Try
             Dim totalSize As Integer
             request = rs.request
@@ -195,7 +207,7 @@ Partial Public Class TileWorker
             If File.Exists(bmpfilename) Then
                 File.Delete(bmpfilename)
             End If
-            Dim bmpFile As New FileStream(bmpfilename, FileMode.CreateNew, FileAccess.Write)
+            bmpFile = New FileStream(bmpfilename, FileMode.CreateNew, FileAccess.Write)
 
 
             ' VB gives the upper bound, so this buffer holds 4097 bytes.
@@ -218,6 +230,7 @@ Partial Public Class TileWorker
             If rs.tried < 2 Then
                 If response Is Nothing = False Then response.Close()
                 If responseStream Is Nothing = False Then responseStream.Close()
+                If bmpFile Is Nothing = False Then bmpFile.Close()
                 ' This slot is still counted while the retry is queued. So the retry starts here
                 ' only if another slot is free; otherwise the DequeueNextDownload call below picks
                 ' it up.
@@ -229,9 +242,12 @@ Partial Public Class TileWorker
         Finally
             If response Is Nothing = False Then response.Close()
             If responseStream Is Nothing = False Then responseStream.Close()
+            If bmpFile Is Nothing = False Then bmpFile.Close()
         End Try
         ' Runs after success and failure alike, releasing the slot taken in DequeueNextDownload.
-        downloadThreads -= 1
+        SyncLock TileStack
+            downloadThreads -= 1
+        End SyncLock
 
         DequeueNextDownload()
 
@@ -529,10 +545,10 @@ Partial Public Class TileWorker
             coords.Latitude += 90
         End If
         If coords.Longitude >= 180 Then
-            coords.Longitude -= 180
+            coords.Longitude -= 360
         End If
-        If coords.Longitude <= -180 Then
-            coords.Longitude += 180
+        If coords.Longitude < -180 Then
+            coords.Longitude += 360
         End If
         ' Web Mercator tile index. Latitude 0, longitude 0 at zoom 1 gives tile (1, 1).
         tp.X = Math.Floor((coords.Longitude + 180.0) / 360.0 * 2 ^ zoom)
