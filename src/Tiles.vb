@@ -60,6 +60,7 @@ Public Class Tile
        End Function
 
        Public Shared Operator =(ByVal t1 As Tile, ByVal t2 As Tile) As Boolean
+           If t1 Is Nothing Then Return t2 Is Nothing
            Return t1.Equals(t2)
        End Operator
 
@@ -112,6 +113,7 @@ Public Class TileBitmap
        End Function
 
        Public Shared Operator =(ByVal tb1 As TileBitmap, ByVal tb2 As TileBitmap) As Boolean
+           If tb1 Is Nothing Then Return tb2 Is Nothing
            Return tb1.Equals(tb2)
        End Operator
 
@@ -120,7 +122,7 @@ Public Class TileBitmap
        End Operator
 
        Public Sub Dispose()
-           Image.Dispose()
+           If Image IsNot Nothing Then Image.Dispose()
            ' Clearing Filename stops a disposed instance from matching live ones for the same
            ' file.
            Filename = ""
