@@ -77,6 +77,7 @@ Public Class VersionWorker
         Dim cachepath As String = System.IO.Path.Combine(Helper.Storage, "osmcache")
 
         Dim s As System.IO.Stream = Nothing
+        Dim fs As System.IO.FileStream = Nothing
         Try
             request = DirectCast(result.AsyncState, System.Net.HttpWebRequest)
             Dim file As String = System.IO.Path.Combine(cachepath, "omm.cab")
@@ -89,7 +90,7 @@ Public Class VersionWorker
             s = response.GetResponseStream()
             System.Windows.Forms.Application.DoEvents()
 
-            Dim fs As New System.IO.FileStream(file, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New System.IO.FileStream(file, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
 
             Dim buffer As Byte() = New Byte(8192) {}
             Dim totRead As Integer = 0
@@ -121,6 +122,9 @@ Public Class VersionWorker
             End If
             If (s IsNot Nothing) Then
                 s.Close()
+            End If
+            If (fs IsNot Nothing) Then
+                fs.Close()
             End If
         End Try
     End Sub
