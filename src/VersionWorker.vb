@@ -79,6 +79,7 @@ Public Class VersionWorker
         Dim storage As String = IO.Path.Combine(Helper.Storage, "osmcache")
         Dim serverStream As IO.Stream = Nothing
         Dim readBytes As Int32
+        Dim fileStream As IO.FileStream = Nothing
 
         Try
 
@@ -93,7 +94,7 @@ Public Class VersionWorker
 
                 Application.DoEvents()
 
-                Dim fileStream As New IO.FileStream(localfile, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+                fileStream = New IO.FileStream(localfile, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
 
                 Dim byteBuffer() As Byte
                 byteBuffer = New Byte(8 * 1024) {}
@@ -120,6 +121,7 @@ Public Class VersionWorker
         Finally
             If Not response Is Nothing Then response.Close()
             If Not serverStream Is Nothing Then serverStream.Close()
+            If Not fileStream Is Nothing Then fileStream.Close()
         End Try
     End Sub
 
