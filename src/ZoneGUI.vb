@@ -304,8 +304,8 @@ Partial Public Class ZoneGUI
             ' Each child's setter recurses, so the size and MainForm reach every descendant.
             gs = Value
             For i As Integer = 0 To (Zones.Count - 1)
-                Zones(i).GraphicsSize = Value
                 Zones(i).MainForm = MainForm
+                Zones(i).GraphicsSize = Value
             Next
         End Set
     End Property
