@@ -112,8 +112,11 @@ Public Class frmMain
     ''' </summary>
     Private Sub loadDefaultTranslationFile()
         Dim r As New StreamReader(System.IO.Path.Combine(Helper.ApplicationData, System.IO.Path.Combine("languages", "default.xml")))
-        ZoneGUI.Trans = Translation.translation.FromXml(r.ReadToEnd())
-        r.Close()
+        Try
+            ZoneGUI.Trans = Translation.translation.FromXml(r.ReadToEnd())
+        Finally
+            r.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -381,15 +384,17 @@ Public Class frmMain
         Catch ex As System.OutOfMemoryException
             Memory.showMemoryMessage(ZoneGUI.Trans.mainform.messages.memory)
             Log("There is not enough memory to start this application.")
+            memGr.Dispose()
             Throw New System.OutOfMemoryException
         Catch ex As Exception
             Log("Render-Exception: " & ex.ToString)
         End Try
         Try
             CopyGraphics(memGr, e.Graphics, Me.Width, Me.Height)
-            memGr.Dispose()
             Log("...Leaving outer Paint()")
         Catch ex As Exception
+        Finally
+            memGr.Dispose()
         End Try
     End Sub
 
@@ -438,7 +443,7 @@ Public Class frmMain
         With Fingers(ButtonID)
             .Position.X = e.X
             .Position.Y = e.Y
-            .MouseDown = True
+            .MouseDown = False
         End With
 
         zGUI.MouseUp(ButtonID, Fingers)
