@@ -195,9 +195,9 @@ Partial Public Class frmMain
   End Sub
 
   Private Sub loadDefaultTranslationFile()
-    Dim tr As New StreamReader(Path.Combine(Helper.ApplicationData, Path.Combine("languages", "default.xml")))
-    ZoneGUI.Trans = Translation.translation.FromXml(tr.ReadToEnd)
-    tr.Close()
+    Using tr As New StreamReader(Path.Combine(Helper.ApplicationData, Path.Combine("languages", "default.xml")))
+      ZoneGUI.Trans = Translation.translation.FromXml(tr.ReadToEnd)
+    End Using
   End Sub
 
   ''' <summary>
@@ -254,6 +254,7 @@ Partial Public Class frmMain
       If File.Exists(Path.Combine(sender.card, Path.Combine("osmcache", "omm.cab"))) Then File.Delete(Path.Combine(sender.card, Path.Combine("osmcache", "omm.cab")))
 
       If File.Exists(Path.Combine(sender.card, Path.Combine("osmcache", "maps.xml"))) Then
+        If File.Exists(Path.Combine(Helper.ApplicationData, "maps.xml")) Then File.Delete(Path.Combine(Helper.ApplicationData, "maps.xml"))
         File.Move(Path.Combine(sender.card, Path.Combine("osmcache", "maps.xml")), Path.Combine(Helper.ApplicationData, "maps.xml"))
       End If
 
@@ -458,7 +459,7 @@ Partial Public Class frmMain
 
   ''' <summary>
   ''' Out-of-memory during render shows a message and rethrows. Other render errors are logged, and
-  ''' the buffer is still copied. Copy errors are swallowed, and in that case memGr is not disposed.
+  ''' the buffer is still copied. Copy errors are swallowed; memGr is disposed in every case.
   ''' </summary>
   Private Sub frmMain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
     Log("frmPaint: IdleTimerReset()")
@@ -473,6 +474,7 @@ Partial Public Class frmMain
     Catch ex As System.OutOfMemoryException
       Memory.showMemoryMessage(ZoneGUI.Trans.mainform.messages.memory)
       Log("There is not enough memory to start this application.")
+      memGr.Dispose()
       Throw New System.OutOfMemoryException
     Catch ex As Exception
       Log("Render-Exception: " + ex.ToString)
@@ -483,11 +485,11 @@ Partial Public Class frmMain
     Try
       Microsoft.Drawing.GraphicsExtension.CopyGraphics(memGr, e.Graphics, Me.Width, Me.Height)
 
-      ' Release resources
-      memGr.Dispose()
-
       Log("...Leaving outer Paint()")
     Catch ex As Exception
+    Finally
+      ' Release resources
+      memGr.Dispose()
     End Try
   End Sub
 
