@@ -9,6 +9,7 @@ Public Class GsmWorker
     Dim durationCounter As Integer = 0
     Dim queryRunning As Boolean = False
     Dim stopAfterQuery As Boolean = False
+    Private ReadOnly queryLock As New Object
     Dim Shared thisInstance As GsmWorker
 
     Dim lastTower As New CellTower
@@ -70,6 +71,11 @@ Public Class GsmWorker
     Private th As Thread
     Public isRunning As Boolean = False
     Public Sub Start()
+        ' A worker that was stopped keeps its loop running, so it is enabled again here.
+        SyncLock queryLock
+            stopAfterQuery = False
+            If isRunning And Not queryRunning Then iEnabled = True
+        End SyncLock
         If Not isRunning Then
             Reset()
             iInterval = 500
@@ -80,22 +86,26 @@ Public Class GsmWorker
         End If
     End Sub
     Private Sub PauseForQuery()
-        If iEnabled Then
-            iEnabled = False
-            queryRunning = True
-        End If
+        SyncLock queryLock
+            If iEnabled Then
+                iEnabled = False
+                queryRunning = True
+            End If
+        End SyncLock
     End Sub
     Private Sub ResumeAfterQuery()
-        queryRunning = False
-        If Not stopAfterQuery Then
-            iEnabled = True
-        End If
+        SyncLock queryLock
+            queryRunning = False
+            If Not stopAfterQuery Then
+                iEnabled = True
+            End If
+        End SyncLock
     End Sub
     Public Sub Stopp()
-        iEnabled = False
-        If queryRunning Then
+        SyncLock queryLock
+            iEnabled = False
             stopAfterQuery = True
-        End If
+        End SyncLock
     End Sub
     Public Sub Dispose()
         Stopp()
@@ -141,10 +151,12 @@ Public Class GsmWorker
                 google.GetLocation(nowTower)
             End If
         Catch ex As Exception
+            ResumeAfterQuery()
             RaiseEvent gsmError()
         End Try
     End Sub
     Private Sub google_GoogleError() Handles google.GoogleError
+        lastTower = New CellTower
         ResumeAfterQuery()
     End Sub
     Private Sub google_GoogleGotLocation(ByVal c As Coordinates, ByVal distance As Integer) Handles google.GoogleGotLocation
