@@ -90,7 +90,9 @@ Public Class ScaleZone
             End If
             ' Zone.Width spans _origdist, so the bar is scaled to the snapped value. For example,
             ' 3700 m gives 3.7 km, snapped to 2 km, and a 100 px zone gives 100 / 3.7 * 2 ≈ 54 px.
-            If Miles = False Then
+            If _origdist = 0 Then
+                pixelWidth = 0
+            ElseIf Miles = False Then
                 pixelWidth = Zone.Width / _origdist * val
             Else
                 pixelWidth = Zone.Width / _origdist * val
