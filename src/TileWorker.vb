@@ -127,7 +127,9 @@ Partial Public Class TileWorker
         url = url.Replace("{GOOG_QUAD}", quad)
         url = url.Replace("{MS_DIGITBR}", (((p.Y And 1) << 1) + (p.X And 1) + 1).ToString())
         url = url.Replace("{MS_DIGIT}", ((((p.Y And 3) << 1) + (p.X And 1))).ToString())
-        url = url.Replace("{Y_DIGIT}", rand.Next(1, 3).ToString())
+        SyncLock rand
+            url = url.Replace("{Y_DIGIT}", rand.Next(1, 3).ToString())
+        End SyncLock
         ' The length (3X+Y) And 7 is between 0 and 7, which never exceeds the seven
         ' characters. For example, X=1 and Y=1 give 4, so "Gali".
         url = url.Replace("{GALILEO}", ("Galileo").Substring(0, ((3 * p.X + p.Y) And 7)))
@@ -137,7 +139,9 @@ Partial Public Class TileWorker
         url = url.Replace("ZZZZ", (17 - zoom).ToString())
         url = url.Replace("{OSM_ZOOM}", zoom.ToString())
         url = url.Replace("{MS_QUADCODE}", quadcode)
-        url = url.Replace("*", rand.Next(4).ToString())
+        SyncLock rand
+            url = url.Replace("*", rand.Next(4).ToString())
+        End SyncLock
         Return url
     End Function
 
@@ -272,6 +276,7 @@ Partial Public Class TileWorker
         RaiseEvent Log("Tile downloaded...")
         Dim myRequestState As RequestState = CType(result.AsyncState, RequestState)
         Dim responseStream As Stream = Nothing
+        Dim newFile As FileStream = Nothing
         Try
             myHttpWebRequest = myRequestState.request
             ' The zoom and x directories must already exist for the FileStream below.
@@ -282,7 +287,7 @@ Partial Public Class TileWorker
             ' Deleting first avoids leaving trailing bytes from a longer, older file, because
             ' OpenOrCreate does not truncate.
             If File.Exists(filename) Then File.Delete(filename)
-            Dim newFile As New FileStream(filename, FileMode.OpenOrCreate, IO.FileAccess.Write)
+            newFile = New FileStream(filename, FileMode.OpenOrCreate, IO.FileAccess.Write)
             ' A VB array bound of 4096 gives 4097 bytes, and the loop copies chunks of up to
             ' that size until Read returns 0.
             Dim data(4096) As Byte
@@ -306,6 +311,7 @@ Partial Public Class TileWorker
             Else
                 If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
                 If Not responseStream Is Nothing Then responseStream.Close()
+                If Not newFile Is Nothing Then newFile.Close()
                 downloadTile(myRequestState.zoom, myRequestState.p, myRequestState.tried + 1)
             End If
         Finally
@@ -313,6 +319,7 @@ Partial Public Class TileWorker
             ' the retry path.
             If Not myHttpWebResponse Is Nothing Then myHttpWebResponse.Close()
             If Not responseStream Is Nothing Then responseStream.Close()
+            If Not newFile Is Nothing Then newFile.Close()
         End Try
         ' Reached after both success and failure, so every started request gives back its slot
         ' exactly once here.
@@ -711,11 +718,11 @@ Partial Public Class TileWorker
         End If
         If coords.Longitude >= 180 Then
             newCoords = coords
-            newCoords.Longitude = newCoords.Longitude - 180
+            newCoords.Longitude = newCoords.Longitude - 360
         End If
-        If coords.Longitude <= -180 Then
+        If coords.Longitude < -180 Then
             newCoords = coords
-            newCoords.Longitude = newCoords.Longitude + 180
+            newCoords.Longitude = newCoords.Longitude + 360
         End If
         ' Uses the Web Mercator tile formula on the original coords. For example, zoom 1 with
         ' longitude 0 gives X=1, and latitude 0 gives (1-0)/2*2, so Y=1.
