@@ -11,7 +11,7 @@ Public Class Serializer
 
    ' Methods
    Public Shared Function FromXml(ByVal Xml As String, ByVal ObjType As Type) As Object
-      Dim objSerializer As XmlSerializer = New XmlSerializer(ObjType)
+      Dim objSerializer As XmlSerializer = New XmlSerializer(ObjType, Serializer.TargetNamespace)
       Dim tr As New IO.StringReader(Xml)
       Dim xmltr As New XmlTextReader(tr)
       Dim obj As Object = objSerializer.Deserialize(xmltr)
