@@ -93,7 +93,9 @@ Public Class ScaleZone
                 parts = 2
             End If
 
-            If Not Miles Then
+            If _origdist = 0 Then
+                pixelWidth = 0
+            ElseIf Not Miles Then
                 ' The bar is shortened in proportion: 3700 m is 3.7 km, which rounds down to
                 ' 2, so a 100-pixel zone gives 100 / 3.7 * 2, about 54 pixels. The same
                 ' formula serves both unit systems.
