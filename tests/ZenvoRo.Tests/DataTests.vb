@@ -97,6 +97,11 @@ Public Class DataTests
         Dim c As Coordinates = Coordinates.Parse(New Coordinates(-3.25, 48.125).ToString())
         Assert.Equal(-3.25, c.Longitude, 9)
         Assert.Equal(48.125, c.Latitude, 9)
+        c = Coordinates.Parse(New Coordinates(-0.5, -0.25).ToString())
+        Assert.Equal(-0.5, c.Longitude, 9)
+        Assert.Equal(-0.25, c.Latitude, 9)
+        ' East of 180 degrees the map goes on at its west edge.
+        Assert.Equal(New Point(0, 1), New TileWorker(Nothing).WorldPosToTile(New Coordinates(190, 0), 1))
         Assert.Equal(New Coordinates(11.5, 48.25), Coordinates.ParseFromGML("11.5 48.25"))
         Assert.Equal(New Coordinates(), Coordinates.ParseFromGML("11 48"))
     End Sub

@@ -61,6 +61,12 @@ Public Class LocationTests
         Assert.Equal(1250, accuracy)
         File.WriteAllText(cell, "262 3 999 4242")
         Assert.True(WaitFor(Function() failed, 15))
+        ' The map stops the worker on the error; GSM switched on again in the settings starts it.
+        gsm.Stopp()
+        found = Nothing
+        File.WriteAllText(cell, "262 1 4711 20102")
+        gsm.Start()
+        Assert.True(WaitFor(Function() found IsNot Nothing, 15))
         gsm.Stopp()
     End Sub
 

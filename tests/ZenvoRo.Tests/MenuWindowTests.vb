@@ -96,4 +96,33 @@ Public Class MenuWindowTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A chosen language becomes default.xml and the one it replaces keeps its own file, which its
+    ''' row then names, so it can be chosen back.
+    ''' </summary>
+    <Fact>
+    Public Sub ChosenLanguageBecomesTheDefaultAndTheOldOneCanBeChosenBack()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim folder As String = Path.Combine(Helper.ApplicationData, "languages")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "default.xml"), DefaultLanguages.createTranslation().Xml)
+        Dim french As Translation.translation = DefaultLanguages.createTranslation()
+        french.language = "Francais"
+        french.filename = "francais"
+        File.WriteAllText(Path.Combine(folder, "francais.xml"), french.Xml)
+        Using boxes As New MessageBoxAnswers(DialogResult.OK)
+            Dim map As MapZone = TestSetup.NewMap()
+            Menu(map, "msettings")
+            Click(TestSetup.GetPrivate(map, "_zSettings"), "zLanguages_Clicked")
+            Dim langs As LanguagesZone = TestSetup.GetPrivate(map, "_zLanguages")
+            Dim rows As List(Of OMMFriends.TransList) = TestSetup.GetPrivate(langs, "localtl")
+            For Each language In New String() {"Francais", "English"}
+                TestSetup.CallPrivate(langs, "menuClicked", "langssel", rows.First(Function(r) r.title.StartsWith(language)).filename)
+                Assert.Equal(language, Translation.translation.FromXml(File.ReadAllText(Path.Combine(folder, "default.xml"))).language)
+            Next
+            map.Dispose()
+        End Using
+        ZoneGUI.Trans = DefaultLanguages.createTranslation()
+    End Sub
+
 End Class
