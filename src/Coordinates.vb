@@ -41,37 +41,37 @@ Public Class Coordinates
         End If
         If str.IndexOf("|"c) > 0 AndAlso str.IndexOf(","c) > 0 Then
             Dim tmp() As String = str.Split("|"c)
-            Dim latlon As String = tmp(0), latlat As String = tmp(1)
+            Dim lonPart As String = tmp(0), latPart As String = tmp(1)
             ' A part without a comma gets ",0", so its fraction is zero.
-            If latlon.IndexOf(",") < 0 Then
-                latlon &= ",0"
+            If lonPart.IndexOf(",") < 0 Then
+                lonPart &= ",0"
             End If
-            If latlat.IndexOf(",") < 0 Then
-                latlat &= ",0"
+            If latPart.IndexOf(",") < 0 Then
+                latPart &= ",0"
             End If
-            Dim deg1 As Integer = Integer.Parse(latlon.Split(","c)(0))
-            Dim min1 As String = latlon.Split(","c)(1)
-            Me.Longitude = Val(min1)
+            Dim deg1 As Integer = Integer.Parse(lonPart.Split(","c)(0))
+            Dim frac1 As String = lonPart.Split(","c)(1)
+            Me.Longitude = Val(frac1)
             ' Dividing once per digit turns the digits after the comma into a fraction and keeps
             ' leading zeros: "11,05" gives 5/100 + 11 = 11.05.
-            For i As Integer = 1 To min1.Length
+            For i As Integer = 1 To frac1.Length
                 Me.Longitude = Me.Longitude / 10
             Next
             ' A negative degree subtracts the fraction, so "-3,25" gives -3.25 and "-0,5" gives
             ' -0.5, since the sign is read from the text.
-            If Not latlon.TrimStart().StartsWith("-") Then
+            If Not lonPart.TrimStart().StartsWith("-") Then
                 Me.Longitude = Me.Longitude + deg1
             Else
                 Me.Longitude = deg1 - Me.Longitude
             End If
 
-            Dim deg2 As Integer = Integer.Parse(latlat.Split(","c)(0))
-            Dim min2 As String = latlat.Split(","c)(1)
-            Me.Latitude = Val(min2)
-            For i As Integer = 1 To min2.Length
+            Dim deg2 As Integer = Integer.Parse(latPart.Split(","c)(0))
+            Dim frac2 As String = latPart.Split(","c)(1)
+            Me.Latitude = Val(frac2)
+            For i As Integer = 1 To frac2.Length
                 Me.Latitude = Me.Latitude / 10
             Next
-            If Not latlat.TrimStart().StartsWith("-") Then
+            If Not latPart.TrimStart().StartsWith("-") Then
                 Me.Latitude = Me.Latitude + deg2
             Else
                 Me.Latitude = deg2 - Me.Latitude
