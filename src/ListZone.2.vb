@@ -60,11 +60,13 @@ Inherits ZoneGUI
 	End Sub
 
     ''' <summary>
-    ''' A new press stops any flick still running. firstY is -1 whenever no press is active.
+    ''' A new press stops any flick still running. firstY is -1 whenever no press is active, and
+    ''' stays so while the list has no bitmap to scroll.
     ''' </summary>
     Public Overrides Function MouseDown(ByVal button As Byte, ByVal fingers() As MouseState) As Boolean
         Me.lastY = fingers(button).Position.Y
         Me.slider.Enabled = False
+        If Me.memBmp Is Nothing Then Return True
         Me.firstY = Me.lastY
         Return True
     End Function

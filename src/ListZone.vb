@@ -89,11 +89,13 @@ Public Class ListZone
     End Sub
 
     ''' <summary>
-    ''' Stopping the slider lets a touch catch a list that is still coasting.
+    ''' Stopping the slider lets a touch catch a list that is still coasting. A list that has not
+    ''' drawn any rows yet has no memBmp to scroll, so no press begins.
     ''' </summary>
     Public Overrides Function MouseDown(ByVal button As Byte, ByVal fingers() As MouseState) As Boolean
         lastY = fingers(button).Position.Y
         Me.slider.Enabled = False
+        If memBmp Is Nothing Then Return True
         firstY = lastY
         Return True
     End Function

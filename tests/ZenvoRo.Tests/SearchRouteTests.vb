@@ -1,4 +1,5 @@
 Imports System.Threading
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' Search, reverse geocoding and routing against the stub server's town.
@@ -20,6 +21,29 @@ Public Class SearchRouteTests
         ors.getLocation("Hauptstrasse 12, Ostrelingen")
         Assert.True(done.WaitOne(10000))
         Assert.StartsWith("Hauptstrasse 12", found.Addresses(0).ToString())
+    End Sub
+
+    ''' <summary>
+    ''' The search window as the menu opens it (downloads allowed): its list is still empty, and a
+    ''' finger drags over it.
+    ''' </summary>
+    <Fact>
+    Public Sub SearchWindowsEmptyListTakesADrag()
+        TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Dim map As MapZone = TestSetup.NewMap(New frmMain)
+        Using boxes As New MessageBoxAnswers(DialogResult.Yes)
+            TestSetup.CallPrivate(map, "zMenu_ButtonClicked", New ButtonZone("msearch", ""))
+        End Using
+        TestSetup.Render(map)
+        Dim fingers(3) As MouseState
+        fingers(0).Position = New Point(240, 400)
+        fingers(0).MouseDown = True
+        map.MouseDown(0, fingers)
+        fingers(0).Position = New Point(240, 300)
+        map.MouseMove(0, fingers)
+        map.MouseUp(0, fingers)
+        TestSetup.Render(map)
+        map.Dispose()
     End Sub
 
     <Fact>
