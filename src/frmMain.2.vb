@@ -238,8 +238,9 @@ Public Class frmMain
                 cfg.Save("map", "mapnik")
             End If
             ' A maps.xml left in the cache folder is moved to ApplicationData, which is the
-            ' only place checked below. File.Move throws if a maps.xml already exists there.
+            ' only place checked below; it replaces a maps.xml already there.
             If IO.File.Exists(System.IO.Path.Combine(sender.card, System.IO.Path.Combine("osmcache", "maps.xml"))) Then
+                If File.Exists(Path.Combine(Helper.ApplicationData, "maps.xml")) Then File.Delete(Path.Combine(Helper.ApplicationData, "maps.xml"))
                 IO.File.Move(System.IO.Path.Combine(sender.card, System.IO.Path.Combine("osmcache", "maps.xml")), Path.Combine(Helper.ApplicationData, "maps.xml"))
             End If
             ' Generated only when no maps.xml exists, so an existing list is kept unchanged.
