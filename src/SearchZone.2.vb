@@ -40,9 +40,10 @@ Public Class SearchZone
 
     Public Sub New(ByVal n As String)
         MyBase.New(n, Trans.search.search)
-        ' The address history is moved out of the map cache before the AutoTextZone is built, so
-        ' the zone opens the file in its new place.
+        ' The address history is moved out of the map cache, replacing one already in its new
+        ' place, before the AutoTextZone is built, so the zone opens the file in its new place.
         If System.IO.File.Exists(System.IO.Path.Combine(Helper.Storage, System.IO.Path.Combine("osmcache", "addresses.txt"))) Then
+            If System.IO.File.Exists(System.IO.Path.Combine(Helper.ApplicationData, "addresses.txt")) Then System.IO.File.Delete(System.IO.Path.Combine(Helper.ApplicationData, "addresses.txt"))
             System.IO.File.Move(System.IO.Path.Combine(Helper.Storage, System.IO.Path.Combine("osmcache", "addresses.txt")), System.IO.Path.Combine(Helper.ApplicationData, "addresses.txt"))
         End If
         text = New AutoTextZone("stext", System.IO.Path.Combine(Helper.ApplicationData, "addresses.txt"))

@@ -50,8 +50,9 @@ Public Class SearchZone
 	Public Sub New (n As String)
 		MyBase.New(n,trans.Search.Search)
 				
-		' An addresses.txt left in Storage\osmcache is moved to ApplicationData before the
-		' AutoTextZone is created, so the text zone opens the moved file.
+		' An addresses.txt left in Storage\osmcache is moved to ApplicationData, replacing one
+		' already there, before the AutoTextZone is created, so the text zone opens the moved file.
+		If System.IO.File.Exists(System.IO.Path.Combine(Helper.Storage,System.IO.Path.Combine("osmcache","addresses.txt"))) AndAlso System.IO.File.Exists(System.IO.Path.Combine(Helper.ApplicationData,"addresses.txt")) Then IO.File.Delete(System.IO.Path.Combine(Helper.ApplicationData,"addresses.txt"))
 		If System.IO.File.Exists(System.IO.Path.Combine(Helper.Storage,System.IO.Path.Combine("osmcache","addresses.txt"))) Then IO.File.Move(System.IO.Path.Combine(Helper.Storage,System.IO.Path.Combine("osmcache","addresses.txt")),System.IO.Path.Combine(Helper.ApplicationData,"addresses.txt"))
 		text = New AutoTextZone("stext",System.IO.Path.Combine(Helper.ApplicationData,"addresses.txt"))
 		AddZone(text)

@@ -24,12 +24,17 @@ Public Class SearchRouteTests
     End Sub
 
     ''' <summary>
-    ''' The search window as the menu opens it (downloads allowed): its list is still empty, and a
-    ''' finger drags over it.
+    ''' The search window as the menu opens it (downloads allowed), on a card whose cache still
+    ''' holds an address history while ApplicationData has one too: the card's is taken. Its list
+    ''' is still empty, and a finger drags over it.
     ''' </summary>
     <Fact>
-    Public Sub SearchWindowsEmptyListTakesADrag()
+    Public Sub SearchWindowTakesTheCardsHistoryAndItsEmptyListADrag()
         TestSetup.Settings(New Coordinates(8.7007, 49.4), 15)
+        Helper.Storage = TestSetup.Card
+        IO.Directory.CreateDirectory(TestSetup.Card & "osmcache")
+        IO.File.WriteAllText(TestSetup.Card & "osmcache/addresses.txt", "Lindenweg 4" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(Helper.ApplicationData, "addresses.txt"), "Hauptstrasse 12" & vbCrLf)
         Dim map As MapZone = TestSetup.NewMap(New frmMain)
         Using boxes As New MessageBoxAnswers(DialogResult.Yes)
             TestSetup.CallPrivate(map, "zMenu_ButtonClicked", New ButtonZone("msearch", ""))
@@ -44,6 +49,7 @@ Public Class SearchRouteTests
         map.MouseUp(0, fingers)
         TestSetup.Render(map)
         map.Dispose()
+        Assert.StartsWith("Lindenweg 4", IO.File.ReadAllText(IO.Path.Combine(Helper.ApplicationData, "addresses.txt")))
     End Sub
 
     <Fact>
